@@ -1,0 +1,19 @@
+Public Class CItemSequenceAlertListDisplay
+    Inherits CItemSequence
+
+    Public Sub New()
+        Me.New(mySettings.DisplayItemSequenceAlertList)
+    End Sub
+
+    Public Sub New(ByVal strItemSequenceString As String)
+        MyBase.New(strItemSequenceString)
+        ' The lowercase "sn" makes the sequential number known but hidden by default.
+        Dim key_array() As String = New String() _
+            {"SN".ToLower, _
+             "AN", _
+             "AT"}
+        DefaultSequenceString = String.Join(",", key_array)
+    End Sub
+
+
+End Class

@@ -1,0 +1,50 @@
+Partial Class FormReaderSettings
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents CheckBoxCustomFormatUserCode As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxCustomFormatRetaggingCounter As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxCustomFormatReservedField As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxCustomFormatAnimalFlag As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxCustomFormatLeadingZeros As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxCustomFormatTime As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxCustomFormatDate As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxCustomFormatCommandPrompt As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxCustomFormatDataBlockFlag As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBoxCustomFormatCountryCodeFormat As System.Windows.Forms.GroupBox
+    Friend WithEvents rbCustomFormatCountryCodeNumeric As System.Windows.Forms.RadioButton
+    Friend WithEvents rbCustomFormatCountryCodeAlfaNumeric As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBoxCustomFormatNumberFormat As System.Windows.Forms.GroupBox
+    Friend WithEvents rbCustomFormatNumberFormatDecimal As System.Windows.Forms.RadioButton
+    Friend WithEvents rbCustomFormatNumberFormatHex As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBoxCustomFormatFieldDelimiter As System.Windows.Forms.GroupBox
+    Friend WithEvents ComboBoxCustomFormatFieldDelimiter As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBoxCustomFormatTagType As System.Windows.Forms.GroupBox
+    Friend WithEvents rbCustomFormatTagTypeNone As System.Windows.Forms.RadioButton
+    Friend WithEvents rbCustomFormatTagTypeAllflex As System.Windows.Forms.RadioButton
+    Friend WithEvents rbCustomFormatTagTypeTiris As System.Windows.Forms.RadioButton
+    Friend WithEvents rbCustomFormatCountryCodeNone As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBoxCustomFormatInitialCharacter As System.Windows.Forms.GroupBox
+    Friend WithEvents ComboBoxCustomFormatInitialCharacter As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBoxCustomFormatOptions As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBoxCustomFormatExample As System.Windows.Forms.GroupBox
+    Friend WithEvents LabelCustomFormatExample As System.Windows.Forms.Label
+    Friend WithEvents TabControlOutputFormatSettings As System.Windows.Forms.TabControl
+    Friend WithEvents TabPageCustomFormatSettings As System.Windows.Forms.TabPage
+    Friend WithEvents TabPageIso24631Settings As System.Windows.Forms.TabPage
+    Friend WithEvents GroupBoxIso24631Start As System.Windows.Forms.GroupBox
+    Friend WithEvents ComboBoxIso24631Start As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBoxOutputFormatSettings As System.Windows.Forms.GroupBox
+    Friend WithEvents TabPageNoSettings As System.Windows.Forms.TabPage
+    Friend WithEvents LabelNoSettings As System.Windows.Forms.Label
+    Friend WithEvents TabPageSettingsNotAvailable As System.Windows.Forms.TabPage
+    Friend WithEvents LabelSettingNotAvailable As System.Windows.Forms.Label
+    Friend WithEvents ButtonFirmwareUpdate As System.Windows.Forms.Button
+    Friend WithEvents ContextMenuUpdate As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents menuItemUpdateReader As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menuItemUpdateBluetooth As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents menuItemUpdateWlan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LabelBarcodeCustomConfig As System.Windows.Forms.Label
+    Friend WithEvents ComboBoxPrinterFormat_ccFormat As System.Windows.Forms.ComboBox
+    Friend WithEvents TabPageJoinData As System.Windows.Forms.TabPage
+    Friend WithEvents FlowLayoutPanelJoinData As System.Windows.Forms.FlowLayoutPanel
+End Class
