@@ -46,6 +46,8 @@ Public Class CAppSettings
         NLIS
         ISO24631
         Hex
+        ' The reader's own EID download format; appended, since the values are stored.
+        In_reader
     End Enum
 
     Public Property EidDisplayFormat As enumEidFormats

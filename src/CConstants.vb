@@ -16,6 +16,11 @@ Public Class CConstants
         NLIS = 3
         ISO24631 = 4
         Hex = 5
+        ' The link list download format (tag number, VID and alert number); FormLinkList restores
+        ' the previous format unless it was this one (5).
+        LrTagLongAlert = 5
+        ' The memory download format that carries every field of a record.
+        ALL_ITEMS = 6
         UseCurrent = 999
     End Enum
 

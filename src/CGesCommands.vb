@@ -40,9 +40,9 @@ Public Class CGesCommands
         Dim ires As enumCommandResult
         For Each ct As CGesCommand In gesCommands
             ires = ct.Send
-            ' Relies on enum order: any value below commandExecuted is an error or cancellation.
+            ' Relies on enum order: any value below result_OK is an error or cancellation.
             ' It stops at the first one and returns it.
-            If ires < enumCommandResult.commandExecuted Then
+            If ires < enumCommandResult.result_OK Then
                 Return ires
             End If
             ' Progress advances only after a command succeeds.

@@ -1,3 +1,12 @@
+''' <summary>
+''' What checkUsbConnected finds; DS_OK is 0, the value its callers test for.
+''' </summary>
+Public Enum DEVICE_STATUS
+    DS_OK = 0
+    DS_NOT_CONNECTED = 1
+    DS_NOT_A_SERIAL_PORT = 2
+End Enum
+
 Public Class CMyDevice
     ''' <summary>
     ''' return DEVICE_STATUS

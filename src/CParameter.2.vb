@@ -284,7 +284,7 @@ Public Class CParameter
         myStatusBar.setText_Status(msg)
         ' A parameter the reader does not know is marked unavailable, which hides it from the
         ' settings.
-        If result = enumCommandResult.ERR_donotExist Then
+        If result = enumCommandResult.result_ErrorReceived Then
             Available = False
         End If
         Return success

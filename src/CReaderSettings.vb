@@ -388,8 +388,8 @@ Public Class CReaderSettings
     End Function
 
     ''' <summary>
-    ''' Matches on the RCAT number rather than the key, so it also reaches RCAT_JOIN_DATA, whose key
-    ''' repeats that of RCAT_CUSTOM_FORMAT.
+    ''' Matches on the RCAT number rather than the key, so it also reaches RCAT.JoinData, whose key
+    ''' repeats that of RCAT.OutputFormat.
     ''' </summary>
     Public Function FindCategoryFromId(ByVal id As Integer) As CCategory
         For Each c As CCategory In m_categories
@@ -426,21 +426,21 @@ Public Class CReaderSettings
         ' calls sets the category order.
         With m_categories
             .Clear()
-            .Add(New CCategory(CCategory.RCAT.RCAT_READER_SETTINGS, "ReaderSettings", True))
-            .Add(New CCategory(CCategory.RCAT.RCAT_DISPLAY, "Display", True))
-            .Add(New CCategory(CCategory.RCAT.RCAT_INTERFACE, "Interface", True))
-            .Add(New CCategory(CCategory.RCAT.RCAT_SCALE, "Scale", True))
-            .Add(New CCategory(CCategory.RCAT.RCAT_PRINTER, "Printer", True))
-            .Add(New CCategory(CCategory.RCAT.RCAT_PRINTER_FORMAT, "PrinterFormat", False))
-            .Add(New CCategory(CCategory.RCAT.RCAT_PRINTER_HEADERS, "PrinterHeaders", True))
-            .Add(New CCategory(CCategory.RCAT.RCAT_BLUETOOTH, "Bluetooth", True))
-            .Add(New CCategory(CCategory.RCAT.RCAT_WLAN, "Wlan", False))
-            .Add(New CCategory(CCategory.RCAT.RCAT_QUICKMENU, "Qmenu", True))
-            .Add(New CCategory(CCategory.RCAT.RCAT_CUSTOM_FORMAT, PKEY_OUTPUTFORMAT, True))
-            ' This category reuses PKEY_OUTPUTFORMAT as its key, the same as RCAT_CUSTOM_FORMAT.
+            .Add(New CCategory(CCategory.RCAT.ReaderSettings, "ReaderSettings", True))
+            .Add(New CCategory(CCategory.RCAT.Display, "Display", True))
+            .Add(New CCategory(CCategory.RCAT.catInterface, "Interface", True))
+            .Add(New CCategory(CCategory.RCAT.Scale, "Scale", True))
+            .Add(New CCategory(CCategory.RCAT.Printer, "Printer", True))
+            .Add(New CCategory(CCategory.RCAT.PrinterFormat, "PrinterFormat", False))
+            .Add(New CCategory(CCategory.RCAT.PrinterHeaders, "PrinterHeaders", True))
+            .Add(New CCategory(CCategory.RCAT.Bluetooth, "Bluetooth", True))
+            .Add(New CCategory(CCategory.RCAT.Wlan, "Wlan", False))
+            .Add(New CCategory(CCategory.RCAT.Qmenu, "Qmenu", True))
+            .Add(New CCategory(CCategory.RCAT.OutputFormat, PKEY_OUTPUTFORMAT, True))
+            ' This category reuses PKEY_OUTPUTFORMAT as its key, the same as RCAT.OutputFormat.
             ' FindCategoryFromKey returns the first match, so lookups by key reach only the custom
             ' format entry. Use FindCategoryFromId to reach this one.
-            .Add(New CCategory(CCategory.RCAT.RCAT_JOIN_DATA, PKEY_OUTPUTFORMAT, True))
+            .Add(New CCategory(CCategory.RCAT.JoinData, PKEY_OUTPUTFORMAT, True))
         End With
     End Sub
     'remark: the appearance of the settings in the gui will basically be determined by the order 
@@ -456,7 +456,7 @@ Public Class CReaderSettings
         If Not myReaderVersion.IsApr500Family() Then
             p = New CParList(5, 16, PKEY_READMODE, "6.100.0")
             p.StringIds = CIntKey.buildIntKeyList(PV.readmode_single_read, "6.100.2", PV.readmode_continuous_read, "6.100.3", PV.readmode_auto, "6.100.4")
-            p.Category = CCategory.RCAT.RCAT_READER_SETTINGS
+            p.Category = CCategory.RCAT.ReaderSettings
             m_items.Add(p)
         End If
         '******************************************
@@ -466,7 +466,7 @@ Public Class CReaderSettings
         ' update_listItems.
         p1.func_update_listItems = AddressOf buildListItems_readTime
         p1.captionKey = "6.110.0"
-        p1.Category = CCategory.RCAT.RCAT_READER_SETTINGS
+        p1.Category = CCategory.RCAT.ReaderSettings
         m_items.Add(p1)
         '****************************************not available in apr500
         If Not myReaderVersion.IsApr500Family() Then
@@ -474,14 +474,14 @@ Public Class CReaderSettings
             p4.ListItems = buildListItems_readTime()
             p4.func_update_listItems = AddressOf buildListItems_readTime
             p4.captionKey = "6.120.0"
-            p4.Category = CCategory.RCAT.RCAT_READER_SETTINGS
+            p4.Category = CCategory.RCAT.ReaderSettings
             m_items.Add(p4)
         End If
         '************************************************************************
         If Not myReaderVersion.IsApr500Family() Then
             Dim p2 As CParameter = New CParNum(5, 19, PKEY_DOUBLEREADS, 1, 10000, 100)
             p2.captionKey = "6.130.0"
-            p2.Category = CCategory.RCAT.RCAT_READER_SETTINGS
+            p2.Category = CCategory.RCAT.ReaderSettings
             p2.IsText = True
             m_items.Add(p2)
         End If
@@ -490,7 +490,7 @@ Public Class CReaderSettings
             c = CIntKey.buildIntKeyList(2, "6.140.2", 4, "6.140.3", 6, "6.140.4", 8, "6.140.5", 10, "6.140.6", 12, "6.140.7", 14, "6.140.8")
             p = New CParList(5, 18, PKEY_TRANSPONDERTYPES, "6.140.0")
             p.StringIds = c
-            p.Category = CCategory.RCAT.RCAT_READER_SETTINGS
+            p.Category = CCategory.RCAT.ReaderSettings
             ' Hidden by default; shown only through show-all or the config file.
             p.ShowInSettings = False
             p.ShowInSettingsDefault = False
@@ -501,7 +501,7 @@ Public Class CReaderSettings
         ' PV.animal_flag_ignore and PV.animal_flag_show_warning serve here, and in many lists
         ' below, only as the numbers 0 and 1 for settings of every kind.
         p6.StringIds = CIntKey.buildIntKeyList(PV.animal_flag_ignore, "6.150.3", PV.animal_flag_show_warning, "6.150.2")
-        p6.Category = CCategory.RCAT.RCAT_READER_SETTINGS
+        p6.Category = CCategory.RCAT.ReaderSettings
         p6.ShowInSettings = False
         p6.ShowInSettingsDefault = False
         m_items.Add(p6)
@@ -510,7 +510,7 @@ Public Class CReaderSettings
             Dim p7 As CParameter = New CParList(6, 20, PKEY_ONLINEMODE)
             p7.captionKey = "6.160.0"
             p7.StringIds = CIntKey.buildIntKeyList(PV.animal_flag_ignore, "6.160.3", PV.animal_flag_show_warning, "6.160.2")
-            p7.Category = CCategory.RCAT.RCAT_READER_SETTINGS
+            p7.Category = CCategory.RCAT.ReaderSettings
             p7.ShowInSettings = False
             p7.ShowInSettingsDefault = False
             m_items.Add(p7)
@@ -523,14 +523,14 @@ Public Class CReaderSettings
             ' list therefore holds 1, 2, 3, 4, 6, 7, 8, 9, 23 and 33, the same numbers as the
             ' outputformat_ members.
             p8.StringIds = CIntKey.buildIntKeyList(PV.animal_flag_show_warning, "6.170.2", PV.codepage_1251_cyrillic, "6.170.3", PV.readmode_single_read, "6.170.4", PV.readmode_continuous_read, "6.170.6", PV.outputformat_raw_data, "6.170.8", PV.outputformat_short_ascii_15, "6.170.9", PV.outputformat_nlis, "6.170.7", PV.outputformat_custom_format, "6.170.5", PV.outputformat_short_ascii_16, "6.170.10", PV.outputformat_short_scp, "6.170.11")
-            p8.Category = CCategory.RCAT.RCAT_CUSTOM_FORMAT
+            p8.Category = CCategory.RCAT.OutputFormat
             m_items.Add(p8)
         End If
         '**********************************not available in apr500
         If Not myReaderVersion.IsApr500Family() Then
             Dim p11 As CParameter = New CParList(7, 69, PKEY_NONESTORAGEMODE, "6.180.0")
             p11.StringIds = CIntKey.buildIntKeyList(PV.animal_flag_ignore, "6.180.3", PV.animal_flag_show_warning, "6.180.2")
-            p11.Category = CCategory.RCAT.RCAT_READER_SETTINGS
+            p11.Category = CCategory.RCAT.ReaderSettings
             p11.ShowInSettings = False
             p11.ShowInSettingsDefault = False
             m_items.Add(p11)
@@ -539,7 +539,7 @@ Public Class CReaderSettings
         If Not myReaderVersion.IsApr500Family() Then
             Dim p18 As CParameter = New CParList(7, 68, PKEY_VIBMOTOR, "6.190.0")
             p18.StringIds = CIntKey.buildIntKeyList(PV.animal_flag_ignore, "6.190.3", PV.animal_flag_show_warning, "6.190.2")
-            p18.Category = CCategory.RCAT.RCAT_READER_SETTINGS
+            p18.Category = CCategory.RCAT.ReaderSettings
             m_items.Add(p18)
         End If
         '*********************************
@@ -547,7 +547,7 @@ Public Class CReaderSettings
             Dim p20 As CParameter = New CParList(7, 20, PKEY_AUDIOVOLUME, "6.200.0")
             ' The volume goes in steps of 20 from 0 to 100.
             p20.StringIds = CIntKey.buildIntKeyList(0, "6.200.2", 20, "6.200.3", 40, "6.200.4", 60, "6.200.5", 80, "6.200.6", 100, "6.200.7")
-            p20.Category = CCategory.RCAT.RCAT_READER_SETTINGS
+            p20.Category = CCategory.RCAT.ReaderSettings
             m_items.Add(p20)
         End If
         '***************************
@@ -555,7 +555,7 @@ Public Class CReaderSettings
         p21.ListItems = buildListItems_switchOffTime()
         p21.func_update_listItems = AddressOf buildListItems_switchOffTime
         p21.captionKey = "6.210"
-        p21.Category = CCategory.RCAT.RCAT_DISPLAY
+        p21.Category = CCategory.RCAT.Display
         m_items.Add(p21)
         '**********************************
         If Not myReaderVersion.IsApr500Family() Then
@@ -563,7 +563,7 @@ Public Class CReaderSettings
             p22.ListItems = buildListItems_showTagTime()
             p22.func_update_listItems = AddressOf buildListItems_showTagTime
             p22.captionKey = "6.211"
-            p22.Category = CCategory.RCAT.RCAT_DISPLAY
+            p22.Category = CCategory.RCAT.Display
             p22.ShowInSettings = False
             p22.ShowInSettingsDefault = False
             m_items.Add(p22)
@@ -573,13 +573,13 @@ Public Class CReaderSettings
         p = New CParList(7, 14, PKEY_EIDDISPLAYFORMAT)
         p.captionKey = "6.220.0"
         p.StringIds = c
-        p.Category = CCategory.RCAT.RCAT_DISPLAY
+        p.Category = CCategory.RCAT.Display
         m_items.Add(p)
         '****************************************
         Dim p24 As CParameter = New CParList(7, 13, PKEY_NOANIMALTAGWARNING)
         p24.captionKey = "6.230.0"
         p24.StringIds = CIntKey.buildIntKeyList(PV.animal_flag_ignore, "6.230.3", PV.animal_flag_show_warning, "6.230.2")
-        p24.Category = CCategory.RCAT.RCAT_DISPLAY
+        p24.Category = CCategory.RCAT.Display
         p24.ShowInSettings = False
         p24.ShowInSettingsDefault = False
         m_items.Add(p24)
@@ -587,20 +587,20 @@ Public Class CReaderSettings
         Dim p25 As CParameter = New CParList(7, 10, PKEY_TIMEFORMAT)
         p25.captionKey = "6.240.0"
         p25.StringIds = CIntKey.buildIntKeyList(PV.animal_flag_ignore, "6.240.3", PV.animal_flag_show_warning, "6.240.2")
-        p25.Category = CCategory.RCAT.RCAT_DISPLAY
+        p25.Category = CCategory.RCAT.Display
         m_items.Add(p25)
         '****************************************
         Dim p26 As CParameter = New CParList(7, 11, PKEY_DATEFORMAT)
         p26.captionKey = "6.250.0"
         p26.StringIds = CIntKey.buildIntKeyList(PV.animal_flag_ignore, "6.250.2", PV.animal_flag_show_warning, "6.250.3")
-        p26.Category = CCategory.RCAT.RCAT_DISPLAY
+        p26.Category = CCategory.RCAT.Display
         m_items.Add(p26)
         '********************************
         If Not myReaderVersion.IsApr500Family() Then
             Dim p27 As CParameter = New CParList(7, 64, PKEY_DISPLAYCOLORS)
             p27.captionKey = "6.260.0"
             p27.StringIds = CIntKey.buildIntKeyList(PV.animal_flag_ignore, "6.260.2", PV.animal_flag_show_warning, "6.260.3")
-            p27.Category = CCategory.RCAT.RCAT_DISPLAY
+            p27.Category = CCategory.RCAT.Display
             m_items.Add(p27)
         End If
         '******************************************** not available on apr500
@@ -614,7 +614,7 @@ Public Class CReaderSettings
             Else
                 p27b.StringIds = CIntKey.buildIntKeyList(PV.animal_flag_ignore, "6.270.2", PV.animal_flag_show_warning, "6.270.3", PV.codepage_1251_cyrillic, "6.270.4", PV.readmode_single_read, "6.270.5")
             End If
-            p27b.Category = CCategory.RCAT.RCAT_DISPLAY
+            p27b.Category = CCategory.RCAT.Display
             p27b.ShowInSettings = False
             p27b.ShowInSettingsDefault = False
             m_items.Add(p27b)
@@ -628,7 +628,7 @@ Public Class CReaderSettings
             Dim q As CParameter = New CParList(6, 17, PKEY_RS232BAUDRATE)
             q.ListItems = buildListItems_rs232_baudrate()
             q.captionKey = "6.280.0"
-            q.Category = CCategory.RCAT.RCAT_INTERFACE
+            q.Category = CCategory.RCAT.catInterface
             q.ShowInSettings = False
             q.ShowInSettingsDefault = False
             m_items.Add(q)
@@ -637,7 +637,7 @@ Public Class CReaderSettings
         '******************************************
         Dim p27c As CParameter = New CParList(49, 64, PKEY_EIDDOWNLOADFORMAT, "6.290.0")
         p27c.StringIds = CIntKey.buildIntKeyList(PV.animal_flag_ignore, "6.290.2", PV.animal_flag_show_warning, "6.290.3", PV.codepage_1251_cyrillic, "6.290.4", PV.readmode_single_read, "6.290.5", PV.readmode_continuous_read, "6.290.6", PV.readmode_auto, "6.290.7")
-        p27c.Category = CCategory.RCAT.RCAT_INTERFACE
+        p27c.Category = CCategory.RCAT.catInterface
         p27c.ShowInSettings = False
         p27c.ShowInSettingsDefault = False
         m_items.Add(p27c)
@@ -647,7 +647,7 @@ Public Class CReaderSettings
         If Not myReaderVersion.IsApr500Family() Then
             Dim p28 As CParameter = New CParList(32, 1, PKEY_BLUETOOTHMODE, "6.301.0")
             p28.StringIds = CIntKey.buildIntKeyList(PV.animal_flag_ignore, "6.301.2", PV.animal_flag_show_warning, "6.301.3", PV.codepage_1251_cyrillic, "6.301.4")
-            p28.Category = CCategory.RCAT.RCAT_BLUETOOTH
+            p28.Category = CCategory.RCAT.Bluetooth
             m_items.Add(p28)
         End If
         '****************************************** not available in apr500
@@ -662,28 +662,28 @@ Public Class CReaderSettings
                 p29.StringIds = CIntKey.buildIntKeyList(PV.animal_flag_ignore, "6.330.2", PV.codepage_1251_cyrillic, "6.330.3", PV.readmode_single_read, "6.330.4", PV.readmode_continuous_read, "6.330.6")
 
             End If
-            p29.Category = CCategory.RCAT.RCAT_BLUETOOTH
+            p29.Category = CCategory.RCAT.Bluetooth
             m_items.Add(p29)
         End If
         '************************************************************************
         If Not myReaderVersion.IsApr500Family() Then
             Dim p30 As CParameter = New CParText(32, 20, PKEY_BLUETOOTHPASSKEY, 8, "1234")
             p30.captionKey = "6.320"
-            p30.Category = CCategory.RCAT.RCAT_BLUETOOTH
+            p30.Category = CCategory.RCAT.Bluetooth
             m_items.Add(p30)
         End If
         '************************************************************************
         If Not myReaderVersion.IsApr500Family() Then
             Dim p31 As CParameter = New CParText(32, 22, PKEY_BLUETOOTHPEERADDRESS, 12)
             p31.captionKey = "6.321"
-            p31.Category = CCategory.RCAT.RCAT_BLUETOOTH
+            p31.Category = CCategory.RCAT.Bluetooth
             m_items.Add(p31)
         End If
         '***************************************************
         If Not myReaderVersion.IsApr500Family() Then
             Dim p32 As CParameter = New CParList(32, 3, PKEY_BLUETOOTHBAUDRATE, "6.310.0")
             p32.ListItems = buildListItems_bluetooth_baudrate()
-            p32.Category = CCategory.RCAT.RCAT_BLUETOOTH
+            p32.Category = CCategory.RCAT.Bluetooth
             p32.ShowInSettings = False
             p32.ShowInSettingsDefault = False
             m_items.Add(p32)
@@ -697,7 +697,7 @@ Public Class CReaderSettings
             Else
                 p40.StringIds = CIntKey.buildIntKeyList(PV.animal_flag_ignore, "6.171.2", PV.animal_flag_show_warning, "6.171.3")
             End If
-            p40.Category = CCategory.RCAT.RCAT_BLUETOOTH
+            p40.Category = CCategory.RCAT.Bluetooth
             m_items.Add(p40)
         End If
         '****************************************************
@@ -712,7 +712,7 @@ Public Class CReaderSettings
             Dim p33 As CParameter = New CParList(33, 1, PKEY_SCALETYPE)
             p33.captionKey = "6.400.0"
             p33.StringIds = sCyList
-            p33.Category = CCategory.RCAT.RCAT_SCALE
+            p33.Category = CCategory.RCAT.Scale
             m_items.Add(p33)
         End If
         '*********************************************************
@@ -721,7 +721,7 @@ Public Class CReaderSettings
             Dim p34 As CParameter = New CParList(33, 2, PKEY_SCALEINTERFACE)
             p34.captionKey = "6.401.0"
             p34.StringIds = sCyList
-            p34.Category = CCategory.RCAT.RCAT_SCALE
+            p34.Category = CCategory.RCAT.Scale
             m_items.Add(p34)
         End If
         '*********************************************************
@@ -729,7 +729,7 @@ Public Class CReaderSettings
             Dim p35 As CParameter = New CParList(33, 3, PKEY_SCALEBAUDRATE)
             p35.ListItems = buildListItems_scale_baudrate()
             p35.captionKey = "6.402.0"
-            p35.Category = CCategory.RCAT.RCAT_SCALE
+            p35.Category = CCategory.RCAT.Scale
             m_items.Add(p35)
 
         End If
@@ -747,7 +747,7 @@ Public Class CReaderSettings
         ' Printer type is created for every model, including the APR500 family.
         p = New CParList(50, 128, PKEY_PRINTERTYPE, "6.500.0")
         p.StringIds = c
-        p.Category = CCategory.RCAT.RCAT_PRINTER
+        p.Category = CCategory.RCAT.Printer
         m_items.Add(p)
         '**************************************************************************
         If myReaderVersion.IsAwr300() OrElse myReaderVersion.IsApr500() Then ' for awr300 and apr500
@@ -755,7 +755,7 @@ Public Class CReaderSettings
             p = New CParList(50, 129, PKEY_PRINTERINTERFACE)
             p.captionKey = "6.501.0"
             p.StringIds = c
-            p.Category = CCategory.RCAT.RCAT_PRINTER
+            p.Category = CCategory.RCAT.Printer
             m_items.Add(p)
         End If
         '*********************************************
@@ -765,14 +765,14 @@ Public Class CReaderSettings
             p = New CParList(50, 130, PKEY_PRINTERBAUDRATE)
             p.captionKey = "6.502.0"
             p.ListItems = l
-            p.Category = CCategory.RCAT.RCAT_PRINTER
+            p.Category = CCategory.RCAT.Printer
             m_items.Add(p)
         End If
         '******************************************** not in apr500
         If Not myReaderVersion.IsApr500Family() Then
             p = New CParText(50, 159, PKEY_PRINTERBLUETOOTHADDRESS, 12)
             p.captionKey = "6.503.0"
-            p.Category = CCategory.RCAT.RCAT_PRINTER
+            p.Category = CCategory.RCAT.Printer
             m_items.Add(p)
         End If
         '******************************************** not in apr500
@@ -781,77 +781,77 @@ Public Class CReaderSettings
             p = New CParList(48, 128, PKEY_WLANMODE)
             p.captionKey = "6.820.0"
             p.StringIds = c
-            p.Category = CCategory.RCAT.RCAT_WLAN
+            p.Category = CCategory.RCAT.Wlan
             m_items.Add(p)
             '******************************************** not in apr500
             c = CIntKey.buildIntKeyList(0, "6.802.2", 1, "6.802.4", 2, "6.802.3")
             p = New CParList(48, 3, PKEY_WLANPROTOCOL)
             p.captionKey = "6.802.0"
             p.StringIds = c
-            p.Category = CCategory.RCAT.RCAT_WLAN
+            p.Category = CCategory.RCAT.Wlan
             m_items.Add(p)
             '******************************************** not in apr500
             c = CIntKey.buildIntKeyList(0, "6.801.2", 3, "6.801.3")
             p = New CParList(48, 2, pkey_wlanAuthentication)
             p.captionKey = "6.801.0"
             p.StringIds = c
-            p.Category = CCategory.RCAT.RCAT_WLAN
+            p.Category = CCategory.RCAT.Wlan
             m_items.Add(p)
             '******************************************** not in apr500
             p = New CParText(48, 21, PKEY_WLANSSID, 32)
             p.captionKey = "6.804"
-            p.Category = CCategory.RCAT.RCAT_WLAN
+            p.Category = CCategory.RCAT.Wlan
             m_items.Add(p)
             '******************************************** not in apr500
             p = New CParText(48, 22, PKEY_WLANPASSPHRASE, 63)
             p.captionKey = "6.805"
-            p.Category = CCategory.RCAT.RCAT_WLAN
+            p.Category = CCategory.RCAT.Wlan
             m_items.Add(p)
             '******************************************** not in apr500
             p = New CParText(48, 132, PKEY_WLANHOSTIP, 15)
             p.captionKey = "6.809"
-            p.Category = CCategory.RCAT.RCAT_WLAN
+            p.Category = CCategory.RCAT.Wlan
             m_items.Add(p)
             '******************************************** not in apr500
             p = New CParNum(48, 131, PKEY_WLANHOSTPORT, 0, 65535, 2015)
             p.IsText = True
             p.captionKey = "6.808"
-            p.Category = CCategory.RCAT.RCAT_WLAN
+            p.Category = CCategory.RCAT.Wlan
             m_items.Add(p)
             '*********************************************
             c = CIntKey.buildIntKeyList(PV.animal_flag_ignore, "6.821.3", PV.animal_flag_show_warning, "6.821.2")
             p = New CParList(48, 138, PKEY_WLANDHCPMODE)
             p.captionKey = "6.821.0"
             p.StringIds = c
-            p.Category = CCategory.RCAT.RCAT_WLAN
+            p.Category = CCategory.RCAT.Wlan
             m_items.Add(p)
             '******************************************** not in apr500
             p = New CParText(48, 130, PKEY_WLANLOCALIP, 15)
             p.captionKey = "6.807"
-            p.Category = CCategory.RCAT.RCAT_WLAN
+            p.Category = CCategory.RCAT.Wlan
             m_items.Add(p)
             '******************************************** not in apr500
             p = New CParNum(48, 129, PKEY_WLANLOCALPORT, 0, 65535, 2010)
             p.IsText = True
             p.captionKey = "6.806"
-            p.Category = CCategory.RCAT.RCAT_WLAN
+            p.Category = CCategory.RCAT.Wlan
             m_items.Add(p)
             '******************************************** not in apr500
             p = New CParText(48, 133, PKEY_WLANGATEWAY, 15)
             p.captionKey = "6.810"
-            p.Category = CCategory.RCAT.RCAT_WLAN
+            p.Category = CCategory.RCAT.Wlan
             m_items.Add(p)
             '******************************************** not in apr500
             p = New CParText(48, 135, PKEY_WLANNETMASK, 15)
             p.captionKey = "6.812"
-            p.Category = CCategory.RCAT.RCAT_WLAN
+            p.Category = CCategory.RCAT.Wlan
             m_items.Add(p)
             '*********************************************
             l = ListItem.buildListItems(9600, "9600", 19200, "19200", 38400, "38400", 57600, "57600", 115200, "115200")
             p = New CParList(48, 4, PKEY_WLANBAUDRATE)
             p.captionKey = "6.803.0"
             p.ListItems = l
-            p.Category = CCategory.RCAT.RCAT_WLAN
+            p.Category = CCategory.RCAT.Wlan
             m_items.Add(p)
         End If
         '************************************************
@@ -859,125 +859,125 @@ Public Class CReaderSettings
             ' There are eleven quick menu slots, keys QMenu0 to QMenu10 with indexes 0 to 10.
             Dim p60 As CParameter = New CParQMenu("QMenu0", 0)
             p60.captionKey = "6.700.0"
-            p60.Category = CCategory.RCAT.RCAT_QUICKMENU
+            p60.Category = CCategory.RCAT.Qmenu
             m_items.Add(p60)
 
             Dim p61 As CParameter = New CParQMenu("QMenu1", 1)
             p61.captionKey = "6.701.0"
-            p61.Category = CCategory.RCAT.RCAT_QUICKMENU
+            p61.Category = CCategory.RCAT.Qmenu
             m_items.Add(p61)
 
             Dim p62 As CParameter = New CParQMenu("QMenu2", 2)
             p62.captionKey = "6.702.0"
-            p62.Category = CCategory.RCAT.RCAT_QUICKMENU
+            p62.Category = CCategory.RCAT.Qmenu
             m_items.Add(p62)
 
             Dim p63 As CParameter = New CParQMenu("QMenu3", 3)
             p63.captionKey = "6.703.0"
-            p63.Category = CCategory.RCAT.RCAT_QUICKMENU
+            p63.Category = CCategory.RCAT.Qmenu
             m_items.Add(p63)
 
             Dim p64 As CParameter = New CParQMenu("QMenu4", 4)
             p64.captionKey = "6.704.0"
-            p64.Category = CCategory.RCAT.RCAT_QUICKMENU
+            p64.Category = CCategory.RCAT.Qmenu
             m_items.Add(p64)
 
             Dim p65 As CParameter = New CParQMenu("QMenu5", 5)
             p65.captionKey = "6.705.0"
-            p65.Category = CCategory.RCAT.RCAT_QUICKMENU
+            p65.Category = CCategory.RCAT.Qmenu
             m_items.Add(p65)
 
             Dim p66 As CParameter = New CParQMenu("QMenu6", 6)
             p66.captionKey = "6.706.0"
-            p66.Category = CCategory.RCAT.RCAT_QUICKMENU
+            p66.Category = CCategory.RCAT.Qmenu
             m_items.Add(p66)
 
             Dim p67 As CParameter = New CParQMenu("QMenu7", 7)
             p67.captionKey = "6.707.0"
-            p67.Category = CCategory.RCAT.RCAT_QUICKMENU
+            p67.Category = CCategory.RCAT.Qmenu
             m_items.Add(p67)
 
             Dim p68 As CParameter = New CParQMenu("QMenu8", 8)
             p68.captionKey = "6.708.0"
-            p68.Category = CCategory.RCAT.RCAT_QUICKMENU
+            p68.Category = CCategory.RCAT.Qmenu
             m_items.Add(p68)
 
             Dim p69 As CParameter = New CParQMenu("QMenu9", 9)
             p69.captionKey = "6.709.0"
-            p69.Category = CCategory.RCAT.RCAT_QUICKMENU
+            p69.Category = CCategory.RCAT.Qmenu
             m_items.Add(p69)
 
             Dim p70 As CParameter = New CParQMenu("QMenu10", 10)
             p70.captionKey = "6.710.0"
-            p70.Category = CCategory.RCAT.RCAT_QUICKMENU
+            p70.Category = CCategory.RCAT.Qmenu
             m_items.Add(p70)
 
         End If
         '**************************************************
         Dim p36 As CParameter = New CParNum(50, 132, PKEY_PRINTERFORMATFLAGS, 0, 9, 0)
-        p36.Category = CCategory.RCAT.RCAT_PRINTER_FORMAT
+        p36.Category = CCategory.RCAT.PrinterFormat
         m_items.Add(p36)
 
         Dim p37 As CParameter = New CParNum(50, 133, PKEY_PRINTERSEPARATORCHARACTER, 0, 255, 0)
-        p37.Category = CCategory.RCAT.RCAT_PRINTER_FORMAT
+        p37.Category = CCategory.RCAT.PrinterFormat
         m_items.Add(p37)
 
         Dim p38 As CParameter = New CParNum(50, 134, PKEY_PRINTERLINESTARTCHARACTER, 0, 255, 0)
-        p38.Category = CCategory.RCAT.RCAT_PRINTER_FORMAT
+        p38.Category = CCategory.RCAT.PrinterFormat
         m_items.Add(p38)
 
         Dim p39 As CParameter = New CParNum(50, 135, PKEY_PRINTERTEAROFFLINE, 0, 75, 0)
         p39.ListItems = buildListItems_printerTearOff()
-        p39.Category = CCategory.RCAT.RCAT_PRINTER_FORMAT
+        p39.Category = CCategory.RCAT.PrinterFormat
         m_items.Add(p39)
 
         Dim p41 As CParameter = New CParNum(50, 136, PKEY_PRINTERINDENTATION, 0, 10, 3)
-        p41.Category = CCategory.RCAT.RCAT_PRINTER_FORMAT
+        p41.Category = CCategory.RCAT.PrinterFormat
         m_items.Add(p41)
 
         Dim p42 As CParameter = New CParNum(50, 138, PKEY_PRINTERCHARACTERSPERLINE, 0, 80, 32)
-        p42.Category = CCategory.RCAT.RCAT_PRINTER_FORMAT
+        p42.Category = CCategory.RCAT.PrinterFormat
         m_items.Add(p42)
         '***************************************
         c = CIntKey.buildIntKeyList(0, "6.551.2", 1, "6.552.3", 2, "6.552.4", 3, "6.552.5")
         p = New CParList(50, 137, PKEY_PRINTERFONTSIZE)
         p.StringIds = c
-        p.Category = CCategory.RCAT.RCAT_PRINTER_FORMAT
+        p.Category = CCategory.RCAT.PrinterFormat
         m_items.Add(p)
         '********************************************
         If Not myReaderVersion.IsApr500Family() Then
             ' These eight texts are group 50, PN 144 to 151, which
             ' is_empty_parameter_value_allowed lets through when empty.
             Dim p43 As CParameter = New CParText(50, 144, PKEY_PRINTERHEADER1, 32)
-            p43.Category = CCategory.RCAT.RCAT_PRINTER_HEADERS
+            p43.Category = CCategory.RCAT.PrinterHeaders
             m_items.Add(p43)
 
             Dim p44 As CParameter = New CParText(50, 145, PKEY_PRINTERHEADER2, 32)
-            p44.Category = CCategory.RCAT.RCAT_PRINTER_HEADERS
+            p44.Category = CCategory.RCAT.PrinterHeaders
             m_items.Add(p44)
 
             Dim p45 As CParameter = New CParText(50, 146, PKEY_PRINTERHEADER3, 32)
-            p45.Category = CCategory.RCAT.RCAT_PRINTER_HEADERS
+            p45.Category = CCategory.RCAT.PrinterHeaders
             m_items.Add(p45)
 
             Dim p46 As CParameter = New CParText(50, 147, PKEY_PRINTERHEADER4, 32)
-            p46.Category = CCategory.RCAT.RCAT_PRINTER_HEADERS
+            p46.Category = CCategory.RCAT.PrinterHeaders
             m_items.Add(p46)
 
             Dim p47 As CParameter = New CParText(50, 148, PKEY_PRINTERHEADER5, 32)
-            p47.Category = CCategory.RCAT.RCAT_PRINTER_HEADERS
+            p47.Category = CCategory.RCAT.PrinterHeaders
             m_items.Add(p47)
 
             Dim p48 As CParameter = New CParText(50, 149, PKEY_PRINTERHEADER6, 32)
-            p48.Category = CCategory.RCAT.RCAT_PRINTER_HEADERS
+            p48.Category = CCategory.RCAT.PrinterHeaders
             m_items.Add(p48)
 
             Dim p49 As CParameter = New CParText(50, 150, PKEY_PRINTERFOOTER1, 32)
-            p49.Category = CCategory.RCAT.RCAT_PRINTER_HEADERS
+            p49.Category = CCategory.RCAT.PrinterHeaders
             m_items.Add(p49)
 
             Dim p50 As CParameter = New CParText(50, 151, PKEY_PRINTERFOOTER2, 32)
-            p50.Category = CCategory.RCAT.RCAT_PRINTER_HEADERS
+            p50.Category = CCategory.RCAT.PrinterHeaders
             m_items.Add(p50)
         End If
 
@@ -987,26 +987,26 @@ Public Class CReaderSettings
             ' matches requestWlanVersion.
             Dim p51 As CParameter = New CParInfo(PKEY_BLUETOOTHVERSION, "XGBTVER")
             p51.captionKey = "6.300.0"
-            p51.Category = CCategory.RCAT.RCAT_BLUETOOTH
+            p51.Category = CCategory.RCAT.Bluetooth
             m_items.Add(p51)
         End If
         '**************************************************
         If Not myReaderVersion.IsApr500Family() Then
             Dim p52 As CParameter = New CParInfo(PKEY_WLANVERSION, "XGWVER")
             p52.captionKey = "6.800.0"
-            p52.Category = CCategory.RCAT.RCAT_WLAN
+            p52.Category = CCategory.RCAT.Wlan
             m_items.Add(p52)
         End If
         '**************************************************************************
         If Not myReaderVersion.IsApr500Family() Then
             Dim p55 As CParameter = New CParNum(6, 21, PKEY_CUSTOMFORMAT, 0, -1, 0)
-            p55.Category = CCategory.RCAT.RCAT_CUSTOM_FORMAT
+            p55.Category = CCategory.RCAT.OutputFormat
             m_items.Add(p55)
         End If
         '************************************************************
         If Not myReaderVersion.IsApr500Family() Then
             Dim p56 As CParameter = New CParNum(6, 11, PKEY_ISO24631START, 0, 255, 2)
-            p56.Category = CCategory.RCAT.RCAT_CUSTOM_FORMAT
+            p56.Category = CCategory.RCAT.OutputFormat
             m_items.Add(p56)
         End If
         '**************************************************************************
@@ -1016,7 +1016,7 @@ Public Class CReaderSettings
         Dim p57 As CParameter = New CParList(7, 7, PKEY_VIDDISPLAYBIG)
         p57.captionKey = "6.221.0"
         p57.StringIds = CIntKey.buildIntKeyList(PV.animal_flag_ignore, "6.221.3", PV.animal_flag_show_warning, "6.221.2")
-        p57.Category = CCategory.RCAT.RCAT_DISPLAY
+        p57.Category = CCategory.RCAT.Display
         p57.ShowInSettings = True
         p57.ShowInSettingsDefault = True
         m_items.Add(p57)
@@ -1027,7 +1027,7 @@ Public Class CReaderSettings
             p58.captionKey = "6.162.0"
             ' Unlike most lists here, values 1 to 3 come from the matching PV.send_ members.
             p58.StringIds = CIntKey.buildIntKeyList(PV.send_no_repeats, "6.162.2", PV.send_repeats, "6.162.3", PV.send_upon_reread, "6.162.4")
-            p58.Category = CCategory.RCAT.RCAT_READER_SETTINGS
+            p58.Category = CCategory.RCAT.ReaderSettings
             p58.ShowInSettings = False
             p58.ShowInSettingsDefault = False
             m_items.Add(p58)
@@ -1038,7 +1038,7 @@ Public Class CReaderSettings
             Dim p145 As CParameter = New CParList(5, 33, PKEY_THERMOCHIPENABLE)
             p145.captionKey = "6.172.0"
             p145.StringIds = CIntKey.buildIntKeyList(PV.animal_flag_ignore, "6.172.2", PV.animal_flag_show_warning, "6.172.3")
-            p145.Category = CCategory.RCAT.RCAT_READER_SETTINGS
+            p145.Category = CCategory.RCAT.ReaderSettings
             p145.ShowInSettings = False
             p145.ShowInSettingsDefault = False
             m_items.Add(p145)
@@ -1050,7 +1050,7 @@ Public Class CReaderSettings
             p146.captionKey = "6.173.0"
             ' Values 1 and 2 are the PV.thermochip_unit_ numbers.
             p146.StringIds = CIntKey.buildIntKeyList(PV.animal_flag_show_warning, "6.173.2", PV.codepage_1251_cyrillic, "6.173.3")
-            p146.Category = CCategory.RCAT.RCAT_READER_SETTINGS
+            p146.Category = CCategory.RCAT.ReaderSettings
             p146.ShowInSettings = False
             p146.ShowInSettingsDefault = False
             m_items.Add(p146)
@@ -1061,7 +1061,7 @@ Public Class CReaderSettings
             p147.captionKey = "6.174.0"
             ' Values 1 to 3 are the PV.thermochip_outputformat_ numbers.
             p147.StringIds = CIntKey.buildIntKeyList(PV.animal_flag_show_warning, "6.174.2", PV.codepage_1251_cyrillic, "6.174.3", PV.readmode_single_read, "6.174.4")
-            p147.Category = CCategory.RCAT.RCAT_CUSTOM_FORMAT
+            p147.Category = CCategory.RCAT.OutputFormat
             p147.ShowInSettings = False
             p147.ShowInSettingsDefault = False
             m_items.Add(p147)
@@ -1073,7 +1073,7 @@ Public Class CReaderSettings
             p148.captionKey = "6.600.0"
             ' Values 0 to 3 are the PV.join_data_barcode_option_ numbers.
             p148.StringIds = CIntKey.buildIntKeyList(PV.animal_flag_ignore, "6.600.2", PV.animal_flag_show_warning, "6.600.3", PV.codepage_1251_cyrillic, "6.600.4", PV.readmode_single_read, "6.600.5")
-            p148.Category = CCategory.RCAT.RCAT_JOIN_DATA
+            p148.Category = CCategory.RCAT.JoinData
             p148.ShowInSettings = False
             p148.ShowInSettingsDefault = False
             m_items.Add(p148)
@@ -1085,10 +1085,10 @@ Public Class CReaderSettings
         If Not (myReaderVersion.IsApr500Family() OrElse Not getEnable(myReaderVersion.Supports_user_device_name())) Then
             ' An empty name is sent to the reader; see is_empty_parameter_value_allowed for group
             ' 1, PN 34.
-            m_items.Add(New CParText(1, 34, PKEY_USERDEVICENAME, 31, "") With {.captionKey = "6.273", .Category = CCategory.RCAT.RCAT_DISPLAY})
+            m_items.Add(New CParText(1, 34, PKEY_USERDEVICENAME, 31, "") With {.captionKey = "6.273", .Category = CCategory.RCAT.Display})
             m_items.Add(New CParList(1, 35, PKEY_USERDEVICENAMEOPTIONS, "6.274.0") With
                         {.StringIds = CIntKey.buildIntKeyList(PV.animal_flag_ignore, "6.274.2", PV.animal_flag_show_warning, "6.274.3"),
-                        .Category = CCategory.RCAT.RCAT_DISPLAY})
+                        .Category = CCategory.RCAT.Display})
         End If
     End Sub
     ''' <summary>
@@ -1126,7 +1126,7 @@ Public Class CReaderSettings
             ' fields hold.
             If success Then success = requestBluetoothVersion()
             If success Then success = requestBluetoothAddress()
-            Dim btModuleConstant As Integer = ReaderVersion.BluetoothModuleConstants.unknown
+            Dim btModuleConstant As Integer = ReaderVersion.BluetoothModuleConstants.none
             ' Without a Bluetooth address no model query is sent, and the module stays unknown.
             If success AndAlso (Not String.IsNullOrEmpty(BluetoothAddress)) Then
                 ' Only a reply code of 14 keeps the model reported by the reader; any other code
@@ -1137,36 +1137,36 @@ Public Class CReaderSettings
                     Case 14
                         Select Case btModuleConstant
                             Case 2
-                                btModuleConstant = ReaderVersion.BluetoothModuleConstants.BT_BM62_2_3_EVOLUTION
+                                btModuleConstant = ReaderVersion.BluetoothModuleConstants.BT53
                             Case 1
                                 Select Case myReaderVersion.ReaderModel
                                     Case ReaderVersion.ReaderModelConstants.AWR300, ReaderVersion.ReaderModelConstants.AWL200, ReaderVersion.ReaderModelConstants.AWR250
-                                        btModuleConstant = ReaderVersion.BluetoothModuleConstants.BT_ANDROID
+                                        btModuleConstant = ReaderVersion.BluetoothModuleConstants.BT43H
                                     Case ReaderVersion.ReaderModelConstants.APR250, ReaderVersion.ReaderModelConstants.APR600, ReaderVersion.ReaderModelConstants.APR800, ReaderVersion.ReaderModelConstants.APR650, ReaderVersion.ReaderModelConstants.APR450, ReaderVersion.ReaderModelConstants.APR150
-                                        btModuleConstant = ReaderVersion.BluetoothModuleConstants.BT_AVD11
+                                        btModuleConstant = ReaderVersion.BluetoothModuleConstants.BT43H
                                 End Select
                         End Select
                     Case Else
                         btModuleConstant = myReaderVersion.Default_BtModule()
                 End Select
                 If String.IsNullOrEmpty(BluetoothAddress) = True Then
-                    btModuleConstant = ReaderVersion.BluetoothModuleConstants.BT_UNDEFINED
+                    btModuleConstant = ReaderVersion.BluetoothModuleConstants.unspecified
                 End If
             End If
             If success Then myReaderVersion.setBluetoothInfo(BluetoothVersion, CType(btModuleConstant, ReaderVersion.BluetoothModuleConstants))
             If success Then success = requestWlanMacAddress()
             If success Then success = requestWlanVersion()
-            Dim wlanModuleConstant As Integer = ReaderVersion.WlanModuleConstants.WLAN_UNDEFINED
+            Dim wlanModuleConstant As Integer = ReaderVersion.WlanModuleConstants.MODULE_WLAN_NONE
             Select Case True
                 ' Select Case True tests the cases in order. The WLAN model query is therefore
                 ' sent only when the MAC address is present and is not FFFFFFFFFFFF. On a reply of
                 ' 14 the case body is empty, and wlanModuleConstant keeps whatever it holds after
                 ' the call.
                 Case String.IsNullOrEmpty(WlanMAcAddress), WlanMAcAddress.ToUpper() = "FFFFFFFFFFFF"
-                    wlanModuleConstant = ReaderVersion.WlanModuleConstants.WLAN_UNDEFINED
+                    wlanModuleConstant = ReaderVersion.WlanModuleConstants.MODULE_WLAN_NONE
                 Case (myDleMachine.send_getWlanModel(wlanModuleConstant) = 14)
                 Case Else
-                    wlanModuleConstant = ReaderVersion.WlanModuleConstants.WLAN_UNDEFINED
+                    wlanModuleConstant = ReaderVersion.WlanModuleConstants.MODULE_WLAN_NONE
             End Select
             myReaderVersion.setWlanInfo(WlanVersion, CType(wlanModuleConstant, ReaderVersion.WlanModuleConstants))
 

@@ -10,6 +10,28 @@ Imports Selverix.modUtl
 ''' the command sequence for the reader.
 ''' </summary>
 Public Class CTask
+    ''' <summary>
+    ''' Field type codes (Typ) as the task file and CIF carry them. The first seven are codes of
+    ''' modTaskProject.FELDTYPEN; that table holds none for the others, which take free numbers.
+    ''' </summary>
+    Public Enum FieldType
+        ft_transponderReading = FELDTYPEN.FTYP_EIC
+        ft_selectionList = FELDTYPEN.FTYP_EXTENDED_SELECTION
+        ft_scaleWeight = FELDTYPEN.FTYP_SCALE
+        ft_loop = FELDTYPEN.FTYP_LOOP_START
+        ft_RecordloopEnd = FELDTYPEN.FTYP_LOOP_END
+        ft_Recordloop = FELDTYPEN.FTYP_RECORDLOOP_START
+        ft_speedloop = FELDTYPEN.FTYP_SPEEDLOOP
+        ft_WeightFromScale = 58
+        ft_MultiWeightFromScale = 59
+        ft_weighttogs1 = 60
+        ft_DelayLoopOnCondition = 90
+        ft_conditionalDelay = 91
+        ft_conditionalJump = 92
+        ft_conditionalCount = 93
+        ft_conditionalWeight = 94
+    End Enum
+
     Public Const KEY_TASKNAME As String = "Name"
     Public Const KEY_TASKDESCRIPTION As String = "Description"
     Public Const KEY_READERTYPE As String = "Device"
@@ -49,16 +71,16 @@ Public Class CTask
     ''' Every slot is always filled on load. Only the first m_num_Fields are used when building
     ''' commands.
     ''' </summary>
-    Private m_fields(May_Fields - 1) As modTaskProject.fieldType
+    Private m_fields(MAX_ANZAHL_FIELDS_GDF - 1) As modTaskProject.fieldType
 
     Private m_options(15) As OPTIONTYPE
-    Private m_groups(May_Class - 1) As GROUPTYPE
+    Private m_groups(MAX_ANZAHL_GROUPS_GDF - 1) As GROUPTYPE
     ''' <summary>
     ''' Fifty conditions, 0..49. This matches the loop in addConditions and the 0..49 range of the
     ''' condition references in fields.
     ''' </summary>
     Private m_conditions(49) As CONDITIONTYPE
-    Private m_downloadSequence(May_Fields - 1) As Short
+    Private m_downloadSequence(MAX_ANZAHL_FIELDS_GDF - 1) As Short
     Private m_gesCommands As New List(Of CGesCommand)
     Private m_filename As String
     Private m_sectionname As String
@@ -176,8 +198,8 @@ Public Class CTask
     End Sub
 
     Private Sub readFields()
-        ' Kept within 0..May_Fields.
-        Me.m_num_Fields = CShort(valMinMax(readString(KEY_NUMFIELDS), 0, May_Fields))
+        ' Kept within 0..MAX_ANZAHL_FIELDS_GDF.
+        Me.m_num_Fields = CShort(valMinMax(readString(KEY_NUMFIELDS), 0, MAX_ANZAHL_FIELDS_GDF))
 
         ' Read the info of the Tasks fields:
         For idx As Integer = 0 To Me.m_fields.Length - 1
@@ -239,7 +261,7 @@ Public Class CTask
 
         pos = 5
 
-        If UBound(us) >= pos Then field.group = CShort(valMinMax(us(pos), 0, May_Class - 1, 0))
+        If UBound(us) >= pos Then field.group = CShort(valMinMax(us(pos), 0, MAX_ANZAHL_GROUPS_GDF - 1, 0))
 
         '/*** Read position 6: Number of options ***/
 
@@ -316,7 +338,7 @@ Public Class CTask
         m_num_Comp = CShort(valMinMax(readString(KEY_NUMCOMP, "0"), 0, 16))
     End Sub
     Private Sub readRecShow()
-        Me.m_rec_Show = CShort(valMinMax(readString(KEY_RECSHOW, "0"), 0, May_Fields))
+        Me.m_rec_Show = CShort(valMinMax(readString(KEY_RECSHOW, "0"), 0, MAX_ANZAHL_FIELDS_GDF))
     End Sub
 
     Private Sub readCondMod()
@@ -382,11 +404,11 @@ Public Class CTask
         For idx As Integer = 0 To Me.m_downloadSequence.Length - 1
             pos = idx
             ' When the stored sequence is shorter than the array, the remaining slots get
-            ' May_Fields. For example, "2,0,1" fills three slots and the rest get May_Fields. An
+            ' MAX_ANZAHL_FIELDS_GDF. For example, "2,0,1" fills three slots and the rest get MAX_ANZAHL_FIELDS_GDF. An
             ' absent key still fills slot 0 from the single empty element.
             If pos > UBound(us) Then
                 ' for backward compatibility: if Downloadsequence not defined, define it dynamically
-                Me.m_downloadSequence(idx) = CShort(May_Fields)
+                Me.m_downloadSequence(idx) = CShort(MAX_ANZAHL_FIELDS_GDF)
             Else
                 Me.m_downloadSequence(idx) = CShort(valMinMax(us(pos), 0, 50, 0))
             End If

@@ -465,5 +465,6 @@ Public Class Connection
         conCOMPORT                          'only one of the serial ports (or the usb one to be more precise)
         conWINSOCKTCP                       'better faster connection, possibility to connect to repeaters, relays... mobile gprs gateways)
         conWINSOCKUDP
+        conBLUETOOTH
     End Enum
 End Class

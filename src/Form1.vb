@@ -412,8 +412,8 @@ Public Class Form1
 
         Me.GroupBoxSideMenu.Enabled = enable
 
-        Dim bId As CBroadCaster.BroadcastMessageId = CBroadCaster.BroadcastMessageId.CMD_ENABLE
-        If Not enable Then bId = CBroadCaster.BroadcastMessageId.CMD_DISABLE
+        Dim bId As CBroadCaster.BroadcastMessageId = CBroadCaster.BroadcastMessageId.CMD_ENABLE_GUI
+        If Not enable Then bId = CBroadCaster.BroadcastMessageId.CMD_DISABLE_GUI
 
         ' activeMenuId goes with the message so receivers can tell which page started the
         ' operation.

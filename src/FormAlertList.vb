@@ -534,7 +534,7 @@ Public Class FormAlertList
     Private Function Alert_edit(ByVal alert As CAlert, ByVal createNew As Boolean) As Boolean
         Dim re As Boolean = False
         Dim result As DialogResult
-        Dim captionId As SID = If(createNew, SID.MENU_ADD_NEW, SID.MENU_EDIT_SELECTED)
+        Dim captionId As SID = If(createNew, SID.DIALOG_TITLE_create_new_alert, SID.DIALOG_TITLE_edit_selected_alert)
         m_formEdit = New FormEditAlert
 
         With m_formEdit

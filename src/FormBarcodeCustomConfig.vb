@@ -23,7 +23,7 @@ Public Class FormBarcodeCustomConfig
 
         Dim result As enumCommandResult
         result = sendCommand("XGNCFG|0")
-        If result = enumCommandResult.CMD_SUCCESSFULL Then
+        If result = enumCommandResult.OK Then
             Dim items() As String = myRxMachine.SubItems(1)
             ' A successful reply with fewer than two sub-items leaves strConfigBytes unchanged but
             ' still returns success.
@@ -141,7 +141,7 @@ Public Class FormBarcodeCustomConfig
         ' Starts empty so that a successful reply without a payload shows an empty input box.
         Dim strConfigBytes As String = ""
         Dim result As Integer = getBarcodeCustomConfigString(strConfigBytes)
-        If result = enumCommandResult.CMD_SUCCESSFULL Then
+        If result = enumCommandResult.OK Then
             Me.RichTextBoxCustomString.Text = strConfigBytes
         Else
             CGuiHelper.MsgBoxError("failed to read configuration from reader", result)
@@ -152,9 +152,9 @@ Public Class FormBarcodeCustomConfig
     Private Sub sendConfigToReader()
 
         Dim result As Integer = setBarcodeCustomConfigString(Me.RichTextBoxCustomString.Text)
-        ' Only CMD_FINISHED_SUCCESSFUL counts as success here; any other code, including
-        ' CMD_SUCCESSFULL, is reported as a failure.
-        If result = enumCommandResult.CMD_FINISHED_SUCCESSFUL Then
+        ' Only OK_emptyAnswer counts as success here; any other code, including
+        ' OK, is reported as a failure.
+        If result = enumCommandResult.OK_emptyAnswer Then
             CGuiHelper.MsgBoxInfo("Printer barcode configuration updated successfully!")
         Else
             CGuiHelper.MsgBoxError("failed to set configuration in reader", result)

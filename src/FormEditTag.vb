@@ -41,7 +41,7 @@ Public Class FormEditTag
         End Get
         Set(value As Boolean)
             m_editModeNew = value
-            Text = _SID(If(m_editModeNew, modStrings.SID.MSG_new_tag, modStrings.SID.MSG_edit_tag))
+            Text = _SID(If(m_editModeNew, modStrings.SID.DIALOG_TITLE_create_new_tag, modStrings.SID.DIALOG_TITLE_edit_selected_tag))
         End Set
     End Property
 

@@ -1,6 +1,24 @@
 Imports System.IO
 Imports Microsoft.VisualBasic.FileIO
 
+''' <summary>
+''' Results of the firmware update steps. OK (0) and ACK (14, the DLE reply code) are what the
+''' steps succeed with; the errors differ from them, from DEVICE_STATUS and from the DLE codes.
+''' </summary>
+Public Enum ERRCODES
+    OK = 0
+    ACK = 14
+    exc_noException = ACK
+    err_userAbort = 101
+    err_SystemError = 102
+    err_timeout = 103
+    err_copyFile = 104
+    err_ejectDrive = 105
+    err_wrong_comport = 106
+    err_readerRestart = 107
+    err_cancelled = 108
+End Enum
+
 Public Class FormFirmwareUpdate
 
     Private m_updateTarget As CDleMachine.UpdateTargetConstants
@@ -1084,4 +1102,38 @@ success:
     End Function
 
 
+
+    Private m_autoConnectSuspended As Boolean
+
+    ''' <summary>
+    ''' Stops (or starts again) the connection timer, and with it auto connect, while the reader is
+    ''' a USB drive.
+    ''' </summary>
+    Private Sub autoConnectSuspend(ByVal suspend As Boolean)
+        m_autoConnectSuspended = suspend
+        If suspend Then
+            myFormConnection.StopTimer()
+        Else
+            myFormConnection.StartTimer()
+        End If
+    End Sub
+
+    Private Sub autoConnectRestore()
+        If m_autoConnectSuspended Then autoConnectSuspend(False)
+    End Sub
+
+    ''' <summary>
+    ''' Runs the update program and waits for its end; the text tells how it ended.
+    ''' </summary>
+    Private Function startExternalUpdate(ByVal updateProgram As String) As String
+        Try
+            Using p As Process = Process.Start(updateProgram)
+                p.WaitForExit()
+                If p.ExitCode = 0 Then Return "Update finished with success."
+                Return String.Format("Update failed (exit code {0}).", p.ExitCode)
+            End Using
+        Catch ex As Exception
+            Return ex.Message
+        End Try
+    End Function
 End Class

@@ -111,19 +111,19 @@ Public Class FormOptions
             changed = (.DisplayItemSequenceAlertList <> mySettings.DisplayItemSequenceAlertList)
             mySettings.DisplayItemSequenceAlertList = .DisplayItemSequenceAlertList
             If changed Then
-                myBroadCaster.sendBroadCast(CBroadCaster.BroadcastMessageId.MSG_LISTVIEW_COLUMN_ORDER_CHANGED, CConstants.ViewMode.VIEWMODE_ALARMLIST)
+                myBroadCaster.sendBroadCast(CBroadCaster.BroadcastMessageId.MSG_LISTVIEW_COLUMN_ORDER_CHANGED, MenuID.MID_GOTO_ALERTLIST)
             End If
 
             changed = (.DisplayItemSequenceLinkList <> mySettings.DisplayItemSequenceLinkList)
             mySettings.DisplayItemSequenceLinkList = .DisplayItemSequenceLinkList
             If changed Then
-                myBroadCaster.sendBroadCast(CBroadCaster.BroadcastMessageId.MSG_LISTVIEW_COLUMN_ORDER_CHANGED, CConstants.ViewMode.VIEWMODE_LINKLIST)
+                myBroadCaster.sendBroadCast(CBroadCaster.BroadcastMessageId.MSG_LISTVIEW_COLUMN_ORDER_CHANGED, MenuID.MID_GOTO_LINKLIST)
             End If
 
             changed = (.DisplayItemSequenceMemory <> mySettings.DisplayItemSequenceMemory)
             mySettings.DisplayItemSequenceMemory = .DisplayItemSequenceMemory
             If changed Then
-                myBroadCaster.sendBroadCast(CBroadCaster.BroadcastMessageId.MSG_LISTVIEW_COLUMN_ORDER_CHANGED, CConstants.ViewMode.VIEWMODE_MEMORY)
+                myBroadCaster.sendBroadCast(CBroadCaster.BroadcastMessageId.MSG_LISTVIEW_COLUMN_ORDER_CHANGED, MenuID.MID_GOTO_MEMORY)
             End If
 
             mySettings.ReaderSettingsShowAll = .ReaderSettingsShowAllSettings

@@ -328,9 +328,9 @@ Partial Public Class FormReaderSettings
         updateParameterValues()
         Dim bResult As Boolean = myReaderSettings.setChangedReaderSettings(True)
 
-        Dim iTime As Short = get_reader_switch_off_time()
+        get_reader_switch_off_time()
 
-        myStatusBar.setText_Status(If(bResult, SID.INFO_device_configuration_set_successfully, SID.ERROR_failed_to_set_device_configuration))
+        myStatusBar.setText_Status(If(bResult, SID.INFO_device_configuration_updated_successfully, SID.ERROR_failed_to_set_device_configuration))
         myStatusBar.hide_Progressbar()
 
         transmission_start_stop_readersettings(False)
@@ -355,7 +355,7 @@ Partial Public Class FormReaderSettings
         myForm1.txRx_show_start(_SID(SID.STATUS_writing_configuration_to_device))
 
         Dim bResult As Boolean = myReaderSettings.setAllReaderSettings(True)
-        myStatusBar.setText_Status(If(bResult, SID.INFO_device_configuration_set_successfully, SID.ERROR_failed_to_set_device_configuration))
+        myStatusBar.setText_Status(If(bResult, SID.INFO_device_configuration_updated_successfully, SID.ERROR_failed_to_set_device_configuration))
         myStatusBar.hide_Progressbar()
 
         transmission_start_stop_readersettings(False)
@@ -472,7 +472,7 @@ Partial Public Class FormReaderSettings
 
 
         'first tell the reader, that we want to change the quick menu settings
-        If sendCommand("XEQMENU") <> enumCommandResult.CR_OK Then
+        If sendCommand("XEQMENU") <> enumCommandResult.OK_emptyAnswer Then
             Return False
         End If
 

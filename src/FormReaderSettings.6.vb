@@ -554,6 +554,15 @@ Partial Public Class FormReaderSettings
         ContextMenuUpdate.Show(ctrl, New Point(ctrl.Width / 2, ctrl.Height / 2), ToolStripDropDownDirection.AboveRight)
     End Sub
 
+    ''' <summary>
+    ''' The device dialog: finds the reader at its USB port and updates it through its drive.
+    ''' </summary>
+    Private Sub showMyDevice()
+        Using f As New FormDeviceUpdate
+            f.ShowDialog(Me)
+        End Using
+    End Sub
+
     Private Sub ButtonFirmwareUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonFirmwareUpdate.Click
         ' Shift-click opens showMyDevice instead of the update menu.
         If My.Computer.Keyboard.ShiftKeyDown Then

@@ -97,7 +97,7 @@ Public Class FormRemoteControl
         Dim maxrows As Integer = myRxMachine.Count - 2
         ' The first and last entries of myRxMachine are never painted as rows.
         For cRow = 1 To maxrows
-            paintRow(AddressOf abc.SetPixel, myRxMachine(cRow))
+            paintRow(AddressOf abc.SetPixel, myRxMachine.Item(cRow))
         Next
 
         ' Unlock before raising the event so listeners receive the bitmap with the new pixels

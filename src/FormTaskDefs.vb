@@ -1264,9 +1264,9 @@ Public Class FormTaskDefs
         Dim titleId As modStrings.SID
 
         If createNew Then
-            titleId = SID.TITLE_option_add
+            titleId = SID.DIALOG_TITLE_create_new_option
         Else
-            titleId = SID.TITLE_option_edit
+            titleId = SID.DIALOG_TITLE_edit_selected_option
         End If
 
         dlg = New FormEditListOption

@@ -221,7 +221,7 @@ Public Class ReaderVersion
     ''' </summary>
     Function GetVersion() As Integer
         Dim result As enumCommandResult = sendCommand("CSV")
-        If result <> enumCommandResult.CC_OK Then
+        If result <> enumCommandResult.OK Then
             Return -1
         End If
         Dim args() As String = myRxMachine.SubItems(1)
@@ -260,7 +260,7 @@ Public Class ReaderVersion
         ' A failed CSS read leaves the serial empty but still counts as success.
         m_strSerialNo = ""
         result = sendCommand("CSS")
-        If result = enumCommandResult.CC_OK Then
+        If result = enumCommandResult.OK Then
             args = myRxMachine.SubItems(1)
             If args.Length = 1 Then
                 m_strSerialNo = args(0)

@@ -63,10 +63,12 @@ Module modCommands
 
     Public Delegate Sub callBack(ByVal numItems As Integer)
     ''' <summary>
-    ''' Result codes are zero or negative, so callers can compare the return directly with a
-    ''' positive item count such as 2 or 3.
+    ''' Error codes are negative; a command that succeeded returns its item count, so callers can
+    ''' compare the return with OK (echo, one data item and OK) or OK_emptyAnswer (echo and OK).
     ''' </summary>
     Public Enum enumCommandResult
+        OK = 3
+        OK_emptyAnswer = 2
         result_OK = 0
         result_TIMEOUT = -1
         result_PortError = -2
@@ -441,8 +443,8 @@ abc:
         If numItems <> enumCommandResult.result_OK Then Return numItems
         ' The deadline uses Timer, which counts seconds since midnight, and commandTimeout is in
         ' seconds, so the default of 5 allows five seconds of waiting.
-        timeout = Timer + commandTimeout
-        Do While Timer < timeout
+        timeout = DateAndTime.Timer + commandTimeout
+        Do While DateAndTime.Timer < timeout
             My.Application.DoEvents()
             ' A dropped connection ends the wait at once instead of running on to the deadline.
             If myConnection.Connected = False Then
@@ -455,7 +457,7 @@ abc:
                 ' Each poll that finds a received item pushes the deadline out again.
                 ' commandTimeout therefore limits the gap between polls that find data, not the
                 ' length of the whole reply.
-                timeout = Timer + commandTimeout ' reset timeout by time between received items ' 3 items only - no postamble
+                timeout = DateAndTime.Timer + commandTimeout ' reset timeout by time between received items ' 3 items only - no postamble
                 ' With both answers empty, as sendCommandW passes them, success is the echo of the
                 ' command line itself. The count is taken at that moment, so items after the echo
                 ' are not waited for.
@@ -497,8 +499,8 @@ abc:
         ' reports each outcome in myStateIndicator as well as in the return value.
         numItems = Send(strCommandLine)
         If numItems <> 0 Then Return numItems
-        timeout = Timer + commandTimeout
-        Do While Timer < timeout
+        timeout = DateAndTime.Timer + commandTimeout
+        Do While DateAndTime.Timer < timeout
             My.Application.DoEvents()
             ' Synchhronization by expected preamble and post-amble
             '

@@ -70,4 +70,23 @@ Module modSoftwareUpdate
         Return checksum
     End Function
 
+    ''' <summary>
+    ''' Extracts the zip file into targetDir, replacing the files that are there. Returns Nothing on
+    ''' success, else the exception.
+    ''' </summary>
+    Function Unzip(ByVal zipFile As String, ByVal targetDir As String) As Exception
+        Try
+            Using archive As Compression.ZipArchive = Compression.ZipFile.OpenRead(zipFile)
+                For Each entry As Compression.ZipArchiveEntry In archive.Entries
+                    Dim target As String = Path.Combine(targetDir, entry.FullName)
+                    Directory.CreateDirectory(Path.GetDirectoryName(target))
+                    If entry.Name <> "" Then Compression.ZipFileExtensions.ExtractToFile(entry, target, True)
+                Next
+            End Using
+        Catch ex As Exception
+            Return ex
+        End Try
+        Return Nothing
+    End Function
+
 End Module

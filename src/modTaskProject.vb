@@ -7,6 +7,10 @@ Module modTaskProject
         Dim Param_2 As Short
         Dim Operation As Short
         Dim Fixed_Val As String
+        ' Operations 0 to 3 compare with a second field; is_NULL needs none.
+        Public Enum operations
+            is_NULL = 4
+        End Enum
     End Structure
 
     Public Const MAX_ANZAHL_FIELDS_GDF As Integer = 40

@@ -241,6 +241,21 @@ Module modTranslation
     End Sub
 
 
+    ''' <summary>
+    ''' Sets the text of every node of the tree whose Name, its caption key, has a caption.
+    ''' </summary>
+    Public Sub tv_updateCaptions(nodes As TreeNodeCollection)
+        For Each node As TreeNode In nodes
+            Dim caption As String = getCaption(node.Name)
+            If caption IsNot Nothing Then node.Text = caption
+            tv_updateCaptions(node.Nodes)
+        Next
+    End Sub
+
+    Public Sub tv_updateCaptions(tv As TreeView)
+        tv_updateCaptions(tv.Nodes)
+    End Sub
+
     Public Sub setCaptions_form(parentControl As Control, keyPrefix As String)
         setCaptions_form(parentControl, keyPrefix, Nothing)
     End Sub
