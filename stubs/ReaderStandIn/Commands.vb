@@ -15,6 +15,7 @@ Partial Public Class ReaderState
     Public Function Answer(line As String) As String
         SyncLock Me
             Received.Add(line)
+            If Received.Count > 20000 Then Received.RemoveRange(0, 10000)
             Dim content = line.Substring(1, line.Length - 2)
             Dim a = content.Split("|"c)
             Dim word = a(0)
@@ -86,10 +87,14 @@ Partial Public Class ReaderState
                     items.Add(L(kv.Key, kv.Value))
                 Next
             Case "XGQMENU"
-                For i = 0 To 10
-                    If (a.Length < 2 OrElse i = N(a, 1)) AndAlso QuickMenu(i) IsNot Nothing Then items.Add(L(i, QuickMenu(i)(0), QuickMenu(i)(1)))
-                Next
+                ' One line per slot: slot|menuId|caption, "0" and "" for an empty slot (so a download clears it).
                 If a.Length >= 2 AndAlso (N(a, 1) < 0 OrElse N(a, 1) > 10) Then Return False
+                For i = 0 To 10
+                    If a.Length < 2 OrElse i = N(a, 1) Then
+                        Dim q = If(QuickMenu(i), {"0", ""})
+                        items.Add(L(i, q(0), q(1)))
+                    End If
+                Next
             Case "XEQMENU" : Array.Clear(QuickMenu, 0, QuickMenu.Length)
             Case "XSQMENU"
                 Dim i = N(a, 1)
@@ -289,9 +294,12 @@ Partial Public Class ReaderState
                 Dim link = FindLink(r.Eid)
                 Return If(link Is Nothing, "", link.Vid)
             Case 2, 56
-                Dim scale = CLng(10 ^ Math.Max(0, Math.Min(f.Decimals, 4)))
-                Dim v = 100 * scale + seed Mod (900 * scale)
-                Return (v / scale).ToString("F" & Math.Max(0, Math.Min(f.Decimals, 4)), Globalization.CultureInfo.InvariantCulture)
+                ' A number with the field's decimals that fits its length, e.g. length 5, 1 decimal: 0.0 .. 999.9
+                Dim dec = Math.Max(0, Math.Min(f.Decimals, 4))
+                Dim digits = Math.Max(1, Math.Min(5, If(f.Length > 0, f.Length, 5) - If(dec > 0, dec + 1, 0)))
+                Dim scale = CLng(10 ^ dec)
+                Dim v = seed Mod (CLng(10 ^ digits) * scale)
+                Return (v / scale).ToString("F" & dec, Globalization.CultureInfo.InvariantCulture)
             Case 0 : Return If(f.Options.Count > 0, f.Options.Values.First()(1), "")
             Case 1, 81 To 84
                 If f.Options.Count = 0 Then Return ""

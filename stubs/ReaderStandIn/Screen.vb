@@ -199,13 +199,16 @@ Partial Public Class ReaderState
                 lastSent(y) = rows(y)
             End If
         Next
+        Dim refreshed = 0
         For i = 1 To ScreenHeight
             Dim y = refreshRow
-            If used + rows(y).Length > ScreenBudget Then Exit For
+            If used + rows(y).Length > ScreenBudget OrElse refreshed > ScreenBudget \ 3 Then Exit For
+            refreshed += rows(y).Length
             refreshRow = (refreshRow + 1) Mod ScreenHeight
             If result.Contains(rows(y)) Then Continue For
             result.Add(rows(y))
             used += rows(y).Length
+            lastSent(y) = rows(y)
         Next
         Return result
     End Function

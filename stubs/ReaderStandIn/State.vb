@@ -164,7 +164,7 @@ Partial Public Class ReaderState
         Dim t As New TaskDef With {.Name = "Weighing", .Prefix = "W", .Suffix = "END"}
         t.Fields(0) = New TaskField With {.Name = "EID", .Type = 7, .Length = 23}
         t.Fields(1) = New TaskField With {.Name = "Date", .Type = 4, .Length = 10}
-        t.Fields(2) = New TaskField With {.Name = "Weight", .Type = 2, .Length = 6, .Decimals = 1}
+        t.Fields(2) = New TaskField With {.Name = "Weight", .Type = 2, .Length = 5, .Decimals = 1}
         t.Fields(3) = New TaskField With {.Name = "Treatment", .Type = 1, .Length = 10, .NumOptions = 2}
         t.Fields(3).Options(0) = {"None", "N"}
         t.Fields(3).Options(1) = {"Wormer", "W1"}
