@@ -306,7 +306,7 @@ Public Class CDleMachine
         ' taken as this reply.
         Clear()
 
-        If myConnection.SendData(bFrame) = 0 Then
+        If myConnection.SendData(bFrame) <> 0 Then
             Return 13
         Else
 
