@@ -1,10 +1,8 @@
 Imports System.Windows.Forms
 
 Public Class FormTranslationTool
-    Private Declare Function FlashWindow Lib "user32" (ByVal wHandle As Integer, ByVal invertStates As Boolean) As Integer
 
     Private Const ACTIVATIONKEY As Keys = Keys.F2
-    Public Declare Function GetAsyncKeyState Lib "user32.dll" (ByVal nVirtKey As Keys) As Short  'needVB to check for hotkey
 
     Private WithEvents broadcaster As CBroadCaster = myBroadCaster
     Private selectedRowIndex As Integer

@@ -9,12 +9,7 @@ Module INIAccess
     ''' The W variants pass Unicode text unchanged. The A variants below use the ANSI code page,
     ''' where other characters may not survive.
     ''' </summary>
-    Private Declare Unicode Function uWritePrivateProfileString Lib "kernel32" Alias "WritePrivateProfileStringW" (ByVal lpApplicationName As String,
-    ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
 
-    Private Declare Unicode Function uGetPrivateProfileString Lib "kernel32" Alias "GetPrivateProfileStringW" (ByVal lpApplicationName As String,
-    ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As String,
-    ByVal nSize As Integer, ByVal lpFileName As String) As Integer
 
 #End Region
 
@@ -38,12 +33,7 @@ Module INIAccess
 
 #End Region
 
-    Private Declare Ansi Function WritePrivateProfileString Lib "kernel32" Alias "WritePrivateProfileStringA" (ByVal lpApplicationName As String,
-    ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
 
-    Private Declare Ansi Function GetPrivateProfileString Lib "kernel32" Alias "GetPrivateProfileStringA" (ByVal lpApplicationName As String,
-    ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As String,
-    ByVal nSize As Integer, ByVal lpFileName As String) As Integer
 
 
     'string INIREAD(path, section, key, Val default)

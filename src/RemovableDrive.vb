@@ -4,27 +4,8 @@
 Public Class RemovableDrive
 
     Private Const INVALID_HANDLE_VALUE As Integer = -1
-    Private Declare Ansi Function CreateFile Lib "kernel32" Alias "CreateFileA" _
-                                      (ByVal lpFileName As String, _
-                                       ByVal dwDesiredAccess As Integer, _
-                                       ByVal dwShareMode As Integer, _
-                                       ByVal lpSecurityAttributes As IntPtr, _
-                                       ByVal dwCreationDisposition As Integer, _
-                                       ByVal dwFlagsAndAttributes As Integer, _
-                                       ByVal hTemplateFile As IntPtr) _
-                                       As IntPtr
 
-    Private Declare Ansi Function DeviceIoControl Lib "kernel32" _
-            (ByVal hDevice As IntPtr, _
-             ByVal dwIoControlCode As Integer, _
-             ByVal lpInBuffer As IntPtr, _
-             ByVal nInBufferSize As Integer, _
-             ByVal lpOutBuffer As IntPtr, _
-             ByVal nOutBufferSize As Integer, _
-             ByRef lpBytesReturned As Integer, _
-             ByVal lpOverlapped As IntPtr) As Integer
 
-    Private Declare Ansi Function CloseHandle Lib "kernel32" (ByVal hObject As IntPtr) As Integer
 
     Private Const OPEN_EXISTING As Integer = 3
     Private Const GENERIC_READ As Integer = &H80000000

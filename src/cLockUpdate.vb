@@ -34,17 +34,8 @@ Public Class cLockUpdate
 
 #Region "API Function Declarations"
 
-    <DllImport("user32.dll", CharSet:=CharSet.Auto)> _
-    Private Shared Function GetClientRect(ByVal hWnd As IntPtr, ByRef lpRECT As RECT) As Integer
-    End Function
 
-    <DllImport("user32.dll", CharSet:=CharSet.Auto, SetLastError:=True)> _
-    Public Shared Function SendMessage(ByVal hWnd As IntPtr, ByVal msg As Integer, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As IntPtr
-    End Function
 
-    <DllImport("user32.dll", CharSet:=CharSet.Auto)> _
-    Private Shared Function RedrawWindow(ByVal hWnd As IntPtr, ByRef lprcUpdate As RECT, ByVal hrgnUpdate As IntPtr, ByVal flags As Integer) As Integer
-    End Function
 
 #End Region
 

@@ -12,9 +12,6 @@ Module modAnimateWindow
     Public Const AW_SLIDE = &H40000
     Public Const AW_VER_POSITIVE = &H4
     Public Const AW_VER_NEGATIVE = &H8
-    Friend Declare Function AnimateWindow Lib "user32" (ByVal hwnd As Integer,
-                                                 ByVal dwtime As Integer,
-                                                 ByVal dwflags As Integer) As Boolean
 
     Sub window_fade_in(hWnd As Integer, Optional dwTime As Integer = 200)
         ' .. $hWnd is window Handle, This is expected to be the current forms handled 

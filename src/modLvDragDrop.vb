@@ -6,7 +6,6 @@
 Module modLvDragDrop
 
     'SendMessageA - ANSI
-    Private Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByRef lParam As Object) As Integer
 
     ''' <summary>
     ''' Sent as wParam of WM_VSCROLL: 0 scrolls one line up, 1 scrolls one line down.

@@ -122,13 +122,6 @@ Module modPortList
 
     ' Interface Setup- und Registry-functions from public DLL
     '
-    Declare Function SetupDiGetClassDevs Lib "setupapi.dll" Alias "SetupDiGetClassDevsA" (ByRef ClassGuid As System.Guid, ByVal Enumerator As String, ByVal hwndParent As IntPtr, ByVal flags As UInt32) As IntPtr
-    Declare Function SetupDiDestroyDeviceInfoList Lib "setupapi.dll" (ByVal DeviceInfoSet As Integer) As Integer
-    Declare Function SetupDiGetDeviceRegistryProperty Lib "setupapi.dll" Alias "SetupDiGetDeviceRegistryPropertyA" (ByVal DeviceInfoSet As IntPtr, ByRef DeviceInfoData As SP_DEVINFO_DATA, ByVal aProperty As UInt32, ByRef PropertyRegDataType As Integer, ByVal PropertyBuffer As String, ByVal PropertyBufferSize As UInt32, ByRef RequiredSize As UInt32) As Boolean
-    Declare Function SetupDiEnumDeviceInfo Lib "setupapi.dll" (ByVal DeviceInfoSet As IntPtr, ByVal MemberIndex As Integer, ByRef DeviceInfoData As SP_DEVINFO_DATA) As Boolean
-    Declare Function SetupDiOpenDevRegKey Lib "setupapi.dll" (ByVal DeviceInfoSet As IntPtr, ByRef DeviceInfoData As SP_DEVINFO_DATA, ByVal Scope As UInt32, ByVal HwProfile As UInt32, ByVal KeyType As UInt32, ByVal samDesired As Integer) As IntPtr
-    Declare Function RegQueryValueEx Lib "advapi32" Alias "RegQueryValueExA" (ByVal hKey As IntPtr, ByVal lpValueName As String, ByVal lpReserved As IntPtr, ByRef lpType As IntPtr, ByVal lpData As String, ByRef lpcbData As IntPtr) As Integer
-    Declare Function RegCloseKey Lib "advapi32" (ByVal hKey As IntPtr) As Integer
 
 
     ''' <summary>

@@ -9,13 +9,7 @@ Module modUtl
     Private Const GWL_EXSTYLE As Integer = -20
     Private Const WS_EX_CLIENTEDGE As Integer = 512
 
-    Private Declare Ansi Function GetWindowLong Lib "user32" Alias "GetWindowLongA" (ByVal handle As IntPtr, ByVal nIndex As Integer) As Integer
-    Private Declare Ansi Function SetWindowLong Lib "user32" Alias "SetWindowLongA" (ByVal handle As IntPtr, ByVal nIndex As Integer, ByVal dwNewLong As Integer) As Integer
-    Public Declare Function GetAsyncKeyState Lib "user32.dll" (ByVal nVirtKey As Keys) As UShort
 
-    <DllImport("user32.dll", EntryPoint:="SendMessage", CharSet:=CharSet.Auto)>
-    Private Function SendMessage(ByVal hWnd As IntPtr, ByVal msg As Integer, ByVal wParam As Integer, <MarshalAs(UnmanagedType.LPWStr)> ByVal lParam As String) As Integer
-    End Function
 
     ''' <summary>
     ''' This one ToolTip instance is shared by every list box passed to these routines.
