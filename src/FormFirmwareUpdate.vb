@@ -86,6 +86,8 @@ Public Class FormFirmwareUpdate
 
     Private Sub FormFirmwareUpdate_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         myBroadCaster.sendBroadCast(CBroadCaster.BroadcastMessageId.MSG_MODAL_WINDOW_CLOSED)
+        ' A failed copy or eject, or the wait page's close box, must not leave auto connect stopped.
+        autoConnectRestore()
         ' Clears the global reference that Load set, so it does not point at a closed form.
         myFormFirmwareUpdate = Nothing
     End Sub
