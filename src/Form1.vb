@@ -255,7 +255,6 @@ Public Class Form1
 
         ' Needs the child forms, because it starts the connection form's timer.
         startTimers()
-        goto_page(MenuID.MID_GOTO_STARTPAGE)
 
         ' The designer starts the form at 0.3 opacity. Full opacity comes either here or when the
         ' splash screen closes.
@@ -1155,6 +1154,8 @@ Public Class Form1
 
     Private Sub Form1_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         RestoreWindow()
+        ' Mono ignores activating a child while the main window is still being shown (Load).
+        goto_page(MenuID.MID_GOTO_STARTPAGE)
 
         If traceEnabled() Then
             traceShow()
