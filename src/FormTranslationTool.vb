@@ -191,11 +191,12 @@ Public Class FormTranslationTool
 
     Private Sub DataGridView1_SelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DataGridView1.SelectionChanged
         If (flagEditEnd) Then
+            ' Cleared first, so that only the first selection change after an edit is redirected
+            ' (setting CurrentCell raises SelectionChanged again).
+            flagEditEnd = False
             With DataGridView1
                 .CurrentCell = .Rows(selectedRowIndex).Cells(selectedColIndex)
             End With
-            ' Cleared so that only the first selection change after an edit is redirected.
-            flagEditEnd = False
         End If
     End Sub
 
