@@ -965,6 +965,13 @@ Public Class Form1
 
         Next
 
+        ' A copied project enables the tasks page as at program start (checkTaskProjects).
+        If nFiles > 0 Then
+            checkTaskProjects()
+            CheckBoxTasks.Visible = myAppSettings.FeatureTasksEnabled
+            myFormStartPage.updateStartButtons()
+        End If
+
         Me.Activate()
 
     End Sub

@@ -1,0 +1,104 @@
+' Program settings page: languages (.lng files), translation tool, options written by FormOptions,
+' the checks of the files dropped on the main window, the log file.
+<Collection("appsettings")>
+Public Class AppSettingsTests
+
+    Public Sub New()
+        ' As Form1.initStringsAndCaptions starts the table.
+        captionTable = New SortedDictionary(Of String, String)
+    End Sub
+
+    Private Shared Function writeLng(name As String, fileType As String, ParamArray lines() As String) As String
+        Dim f = IO.Path.Combine(myPath.Path_language, name)
+        IO.File.WriteAllText(f, "[FileType]" & vbCrLf & "FileType=" & fileType & vbCrLf & "[Strings]" & vbCrLf &
+                             String.Join(vbCrLf, lines) & vbCrLf)
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub LngHeaderNeedsTheLanguageFileTypeOfEitherAppName()
+        Assert.True(is_lng_file_header_ok(writeLng("Selverix.t1.lng", "selverix language file, File Version 1.00")))
+        Assert.True(is_lng_file_header_ok(writeLng("Selverix.t2.lng", CApp.getAppName_senselink() & " Language File, File Version 1.00")))
+        Assert.False(is_lng_file_header_ok(writeLng("Selverix.t3.lng", "SelveRix Settings File, File Version 1.00")))
+        Assert.False(is_lng_file_header_ok(IO.Path.Combine(myPath.Path_language, "missing.lng")))
+    End Sub
+
+    <Fact>
+    Public Sub CaptionLookupGivesNothingForAMissingKeyAndTheTextOtherwise()
+        mySettings.lngSelection = enumLngSelection.Lng
+        registerCaption("97.1.0", "Text")
+        Assert.Equal("Text", getCaption("97.1.0"))
+        Assert.Null(getCaption("97.2.0"))
+        Assert.Null(getCaption(Nothing))
+    End Sub
+
+    <Fact>
+    Public Sub P1_LanguageFileTakesOverOnlyRegisteredKeys()
+        mySettings.lngSelection = enumLngSelection.Lng
+        registerCaption("97.3.0", "Settings")
+        Dim f = writeLng("Selverix.de.lng", makeFileTypeString_language(), "97.3.0=Einstellungen", "97.4.0=Unbekannt")
+        load_strings_from_lngFile(f, False)
+        Assert.Equal("Einstellungen", getCaption("97.3.0"))
+        Assert.Null(getCaption("97.4.0"))
+    End Sub
+
+    <Fact>
+    Public Sub P4_SavedCaptionTableIsALanguageFileThatLoadsBack()
+        mySettings.lngSelection = enumLngSelection.Lng
+        mySettings.LngFileName = ""
+        registerCaption("97.5.0", "Edited caption")
+        Assert.True(saveCaptionTable())
+        Dim f = myPath.getFullFileName_current_lngFile()
+        Assert.Equal(myPath.getFullFileName_default_lngFile(), f)
+        Assert.True(is_lng_file_header_ok(f))
+        registerCaption("97.5.0", "changed")
+        load_strings_from_lngFile(f, False)
+        Assert.Equal("Edited caption", getCaption("97.5.0"))
+    End Sub
+
+    <Fact>
+    Public Sub P2_ColumnOrderWrittenByOptionsReachesTheListKeys()
+        ' FormOptions stores the display order as a key string; the alert list reorders its columns by it.
+        mySettings.DisplayItemSequenceAlertList = "AT,AN,sn,XX"
+        Assert.Equal({"AT", "AN", "sn"}, New CItemSequenceAlertListDisplay().getAllItemKeys())
+        Assert.Equal({"AT", "AN"}, New CItemSequenceAlertListDisplay().getActiveItemKeys())
+        ' The receivers accept the broadcast when its parameter is their own MenuID (their form ID).
+        Assert.Equal(CInt(FormID.FID_ALERTLIST), CInt(MenuID.MID_GOTO_ALERTLIST))
+        Assert.Equal(CInt(FormID.FID_MEMORY), CInt(MenuID.MID_GOTO_MEMORY))
+    End Sub
+
+    <Fact>
+    Public Sub P3_UpdateIntervalDecidesTheCheck()
+        mySettings.ProgramUpdateInterval = CConstants.ProgramUpdateInterval.Never
+        Assert.False(mySettings.isProgramUpdateCheckRequired())
+        mySettings.ProgramUpdateInterval = CConstants.ProgramUpdateInterval.Weekly
+        mySettings.SetProgramUpdateLastCheck(Now.AddDays(-30))
+        Assert.True(mySettings.isProgramUpdateCheckRequired())
+        mySettings.SetProgramUpdateLastCheck()
+        Assert.False(mySettings.isProgramUpdateCheckRequired())
+    End Sub
+
+    <Fact>
+    Public Sub M4_DroppedFilesAreCheckedByTheirHeaders()
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "appset-drop")
+        IO.Directory.CreateDirectory(dir)
+        Dim apr = IO.Path.Combine(dir, "p.apr")
+        IO.File.WriteAllText(apr, "[Project]" & vbCrLf & "FileType=0" & vbCrLf)
+        Assert.Equal(3, CTaskProject.check_fileHeader_taskProject(apr))
+        Assert.Equal(2, CTaskProject.check_fileHeader_taskProject(IO.Path.Combine(dir, "none.apr")))
+        IO.File.WriteAllText(apr, "[Project]" & vbCrLf & "FileType=20562" & vbCrLf & "FileVersion=1" & vbCrLf)
+        Assert.Equal(0, CTaskProject.check_fileHeader_taskProject(apr))
+        Dim lng = IO.Path.Combine(dir, "Selverix.fr.lng")
+        IO.File.WriteAllText(lng, "[FileType]" & vbCrLf & "FileType=something else" & vbCrLf)
+        Assert.False(is_lng_file_header_ok(lng))
+        Assert.Equal("showInSettings.cfg", myPath.get_fileName_showInSettings())
+        Assert.Equal(IO.Path.GetDirectoryName(CPath.get_fullFileName_MySettings()), IO.Path.GetDirectoryName(myPath.get_fullFileName_showInSettings()))
+    End Sub
+
+    <Fact>
+    Public Sub M5_LogFileRecordsTheMessages()
+        myLogFile.Log_msg("appset log line")
+        Assert.Contains("appset log line", IO.File.ReadAllText(myLogFile.Filename()))
+        Assert.Equal(".log", IO.Path.GetExtension(myLogFile.Filename()))
+    End Sub
+End Class
