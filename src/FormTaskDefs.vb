@@ -312,6 +312,8 @@ Public Class FormTaskDefs
             lst(idx) = CType(ListViewOptions.Items(idx).Tag, CSelectionListEntry)
             idx += 1
         End While
+        ' The new order is what writeList and XSELO use, so the list counts as changed like after add, edit and delete.
+        lst.SetDirtyFlag()
     End Sub
 
     Private Sub fillListViewTasks(ByVal taskList As List(Of CTask))
