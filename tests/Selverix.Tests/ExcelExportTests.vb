@@ -4,7 +4,7 @@ Public Class ExcelExportTests
     ''' <summary>Runs the export and returns the lines of the file the stand-in wrote, without its first line.</summary>
     Private Shared Function exportedLines(export As Action) As String()
         ' The progress window that the exports show is centred on the main window, as in the program.
-        If myForm1 Is Nothing Then myForm1 = New Form1
+        If myForm1 Is Nothing OrElse myForm1.IsDisposed Then myForm1 = New Form1 ' StartTests closes its own
         Dim folder = CPath.getSelverixDataPath()
         Dim before = If(IO.Directory.Exists(folder), IO.Directory.GetFiles(folder, "Excel *.txt"), New String() {})
         export()

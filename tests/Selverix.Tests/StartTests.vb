@@ -1,6 +1,9 @@
 ' M1: the main window as the program starts it (splash, side menu, start page) and every page it
 ' opens; the settings written through INIAccess on close and read back on the next start.
 
+' The test classes share the program's globals (myForm1, the pages); they run one after another.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 Public Class StartTests
 
     Private Shared Sub Pump(ms As Integer)
@@ -19,7 +22,12 @@ Public Class StartTests
     <Fact>
     Public Sub MainWindowShowsStartPageAndOpensEveryPage()
         myAppSettings.FeatureTasksEnabled = True ' as with -tdd or a task project: all eight pages
-        If myForm1 IsNot Nothing Then myForm1.Dispose()
+        If myForm1 IsNot Nothing Then
+            ' A main window made by another test class (never loaded) would still take the shared
+            ' broadcasts through its WithEvents field and throw on its empty side menu.
+            GetType(Form1).GetProperty("broadcaster", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(myForm1, Nothing)
+            myForm1.Dispose()
+        End If
         Dim f As New Form1
         f.Show()
         Pump(4000) ' the splash screen closes after 1.5 s
