@@ -40,6 +40,7 @@ Public Class ReaderSettingsTests
             reader.Start(0)
             myForm1 = New Form1
             myStatusBar = New CStatusBar(myForm1.StatusStrip1, myForm1.LabelVersionToolTip)
+            myFormReaderSettings = New FormReaderSettings(MenuID.MID_GOTO_READERSETTINGS)
             myFormConnection = New FormConnection(MenuID.MID_GOTO_CONNECTION)
             myFormConnection.Show()
         End If
