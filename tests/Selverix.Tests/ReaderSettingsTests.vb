@@ -104,15 +104,16 @@ Public Class ReaderSettingsTests
                  Dim n = Par(Of CParNum)(Function(p) reader.State.Params.ContainsKey(p.GN & "|" & p.PN))
                  n.Value = "99999"   ' out of range: sent as the code sends it
                  Dim q = myReaderSettings.Items.OfType(Of CParQMenu).First(Function(x) x.Index = 0)
-                 q.MenuId = 5 : q.MenuCaption = "Data"
+                 q.MenuId = 5 : q.MenuCaption = "Data" : q.Value = "5"   ' as updateFromControl does
                  myReaderSettings.setChangedReaderSettings(False)
                  Assert.Contains(reader.State.Received, Function(l) l = "[XSPARV|" & n.GN & "|" & n.PN & "|99999]")
                  Assert.Equal("99999", reader.State.Params(n.GN & "|" & n.PN))
                  Assert.Contains("[XEQMENU]", reader.State.Received)
                  Assert.Equal({"5", "Data"}, reader.State.QuickMenu(0))
-                 q.MenuId = 0
+                 ' Reading again rebuilds the parameter list (initSettings), so the slot is looked up anew.
                  myReaderSettings.requestAllReaderSettings(True)
-                 Assert.Equal(5, q.MenuId)
+                 Assert.Equal(5, myReaderSettings.Items.OfType(Of CParQMenu).First(Function(x) x.Index = 0).MenuId)
+                 Assert.Equal("99999", myReaderSettings.Items.OfType(Of CParNum).First(Function(x) x.GN = n.GN AndAlso x.PN = n.PN).Value)
              End Sub)
     End Sub
 
@@ -157,7 +158,7 @@ Public Class ReaderSettingsTests
                  Connect()
                  reader.State.BarcodeConfig = "^XA^FO50,50^XZ"
                  Using dlg As New FormBarcodeCustomConfig
-                     Dim h = dlg.Handle
+                     dlg.Show()   ' PerformClick does nothing on a button that is not shown
                      dlg.ButtonGetCustomString.PerformClick()
                      Assert.Equal("^XA^FO50,50^XZ", dlg.RichTextBoxCustomString.Text)
                      dlg.RichTextBoxCustomString.Text = "^XA^FO10,10^XZ"
