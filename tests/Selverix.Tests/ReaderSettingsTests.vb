@@ -172,6 +172,50 @@ Public Class ReaderSettingsTests
     End Sub
 
     <Fact>
+    Public Sub R7M7_ChosenCategoriesAreKeptAndShowAllShowsEverything()
+        OnUi(Sub()
+                 Connect()
+                 Dim showAll = myReaderSettings.ShowAllParametersInSettings
+                 Try
+                     myReaderSettings.ShowAllParametersInSettings = False
+                     myReaderSettings.initSettings()
+                     myReaderSettings.FindCategoryFromKey("Display").ShowInSettings = False
+                     myReaderSettings.save_showInSettings()   ' as FormReaderSettingsConfig's OK does
+                     myReaderSettings.initSettings()
+                     Assert.False(myReaderSettings.FindCategoryFromKey("Display").ShowInSettings)
+                     myReaderSettings.ShowAllParametersInSettings = True
+                     myReaderSettings.initSettings()
+                     Assert.All(myReaderSettings.Categories.Cast(Of CCategory), Sub(c) Assert.True(c.ShowInSettings))
+                 Finally
+                     myReaderSettings.ShowAllParametersInSettings = False
+                     myReaderSettings.initSettings()
+                     myReaderSettings.FindCategoryFromKey("Display").ShowInSettings = True
+                     myReaderSettings.save_showInSettings()
+                     myReaderSettings.ShowAllParametersInSettings = showAll
+                 End Try
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub R8_ReaderFirmwareFilesInTheUpdatesFolderAreOffered()
+        OnUi(Sub()
+                 Connect()
+                 myReaderSettings.requestAllReaderSettings(True)
+                 Dim f = IO.Path.Combine(myPath.Path_fwUpdates, "awr300_V9.98.exe")
+                 IO.File.WriteAllText(f, "stand-in")
+                 Try
+                     Dim r = 0, b = 0, w = 0
+                     CUpdateFile.countUpdateFiles(r, b, w)
+                     ' Over TCP (not the reader's USB port) only reader .exe files are offered.
+                     Assert.Equal(IO.Directory.GetFiles(myPath.Path_fwUpdates, "awr300*.exe").Length, r)
+                     Assert.Equal(0, b + w)
+                 Finally
+                     IO.File.Delete(f)
+                 End Try
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ParameterAnsweredWithErrorBecomesUnavailable()
         OnUi(Sub()
                  Connect()
