@@ -1,0 +1,89 @@
+' Recorded data, link list and alert list through the program's own classes: reader jobs against the stand-in, file rules.
+Public Class DataPagesTests
+
+    <Fact(Skip:="Hangs in the test host: the first sendCommand gets no reply there (the connection's Forms timer does not tick without the program's message loop); the same jobs work in the GUI")>
+    Public Sub ReaderJobsOfTheDataPages()
+        Dim reader As New ReaderStandIn.Reader("AWR300")
+        Dim port = reader.Start(0)
+        Dim joiner As New FormConnection(MenuID.MID_GOTO_CONNECTION)' joins myConnection.DataReceived to myRxMachine, as the program does
+
+        Dim h = joiner.Handle ' the connection's timer and the joiner run on this thread's message queue
+        Try
+            myConnection.ConnectionSettings = New CConnectionSettings With {.ConnectionType = Connection.enumCONNECTIONTYPES.conWINSOCKTCP, .RemoteHost = "127.0.0.1", .RemotePort = port}
+            Assert.True(myConnection.Connect(True))
+            ' D1: the group list, one CMemoryGroup per line, with the count XGGROUP must return.
+            Assert.True(sendCommand("XGGROUPS") > 2)
+
+            Dim groups As New CMemoryGroupsList
+            For Each line As String() In myRxMachine.SubItemsList
+                groups.Add(New CMemoryGroup(line))
+            Next
+            Assert.Equal(reader.State.Groups.Count, groups.Count)
+            ' D2: one group with the tag download format set to ALL_ITEMS and restored afterwards.
+            Dim mg = groups.MemoryGroups(0)
+            Dim oldFormat As CConstants.TagDownloadFormat
+            Assert.True(CReaderCommands.set_download_format(CConstants.TagDownloadFormat.ALL_ITEMS, oldFormat))
+            Assert.True(sendCommand("XGGROUP", mg.GroupId) > 2)
+            mg.addFields(myRxMachine.SubItemsList)
+            mg.addData(myRxMachine.SubItemsList)
+
+            Assert.Equal(mg.CountExpected, mg.Count)
+            Assert.Equal(22, mg.GetRecord(0).Eid.Length)
+            CReaderCommands.set_download_format(oldFormat)
+            Assert.Equal(CInt(oldFormat), CReaderCommands.get_eid_download_format())
+
+            ' L1 and L2: download the link list, upload it again one [E<eid>|vid|alert] line per tag.
+            Assert.True(CLinkList.sendGetLinklist() > 2)
+
+            myLinkList = New CLinkList(myRxMachine.SubItemsList)
+            Assert.Equal(reader.State.LinkList.Count, myLinkList.Items.Count)
+            Dim before = reader.State.Received.Count
+            Assert.True(CLinkList.sendEraseLinkList() >= 0)
+
+            For i = 0 To myLinkList.Items.Count - 1
+                Assert.Equal(enumCommandResult.result_OK, myLinkList.sendTag(i))
+            Next
+            Assert.Equal(myLinkList.Items.Count, reader.State.LinkList.Count)
+            Assert.StartsWith("[E", reader.State.Received(before + 1))
+
+            ' A1 and A2: download the alert list and upload it (XEALERT, then XSALERT per alert).
+            Assert.True(CAlertList.sendGetAlertlist() > 2)
+
+            myAlertList = New CAlertList(myRxMachine.SubItemsList)
+            Assert.Equal(3, myAlertList.Items.Count)
+            myAlertList.Items(2).AlertMessage = "Sold"
+            Assert.True(CAlertList.sendEraseAlertList() >= 0)
+            For i = 0 To myAlertList.Items.Count - 1
+                Assert.True(myAlertList.sendAlert(i) >= 0)
+            Next
+            Assert.Equal("Sold", reader.State.Alerts(3))
+        Finally
+            myConnection.Disconnect()
+            joiner.Dispose()
+            reader.Stop()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ListsSurviveTheirFilesAndRefuseOtherTypes()
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "data-tests-" & Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(dir)
+        Dim links As New CLinkList
+        links.Add(New CTag("1000000982000123456789", "Cow1", 1))
+        links.saveToFile(IO.Path.Combine(dir, "a.alLink"))
+        Dim loaded As New CLinkList
+        loaded.loadFromFile(IO.Path.Combine(dir, "a.alLink"))
+        Assert.Equal("Cow1", loaded.Items.Single.Vid)
+        Dim alerts As New CAlertList
+        alerts.Add(New CAlert(4, "Check"))
+        alerts.saveToFile(IO.Path.Combine(dir, "a.alAlert"))
+        Dim loadedAlerts As New CAlertList
+        loadedAlerts.loadFromFile(IO.Path.Combine(dir, "a.alAlert"))
+        Assert.Equal("Check", loadedAlerts.FindAlertFromId(4).AlertMessage)
+        ' The type that loadFromFile checks is the one saveToFile wrote into the header.
+        Dim header As New CFile(IO.Path.Combine(dir, "a.alAlert"))
+        header.ReadFileHeader()
+        Assert.Equal(CAlertList.makeFileTypeString_alertList(), header.FileType)
+        IO.Directory.Delete(dir, True)
+    End Sub
+End Class
