@@ -50,6 +50,8 @@ Public Class FormReader_base
         '
         'init background (Picturebox):
         m_pictureBox_original.Image = m_panel_background.BackgroundImage
+        ' Mono does not apply AutoSize to this hidden box; updateGUI and moveControl need the image size.
+        m_pictureBox_original.Size = m_pictureBox_original.Image.Size
         '
         'init bounds of the embedded display:
         m_display_originalBounds = m_pictureBox_display.Bounds
