@@ -1,5 +1,6 @@
 ' The connection page, the command layer, the serial monitor and the remote control against the
 ' reader stand-in (stubs/ReaderStandIn) on a free port of 127.0.0.1.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 <Collection("reader")>
 Public Class ConnectionTests
     Implements IDisposable
