@@ -4,8 +4,7 @@
 Public Class AppSettingsTests
 
     Public Sub New()
-        ' As Form1.initStringsAndCaptions starts the table.
-        captionTable = New SortedDictionary(Of String, String)
+        OnUi(Sub() MainWindow()) ' its Form1.initStringsAndCaptions starts the caption table
     End Sub
 
     Private Shared Function writeLng(name As String, fileType As String, ParamArray lines() As String) As String
@@ -17,33 +16,40 @@ Public Class AppSettingsTests
 
     <Fact>
     Public Sub LngHeaderNeedsTheLanguageFileTypeOfEitherAppName()
+        OnUi(Sub()
         Assert.True(is_lng_file_header_ok(writeLng("Selverix.t1.lng", "selverix language file, File Version 1.00")))
         Assert.True(is_lng_file_header_ok(writeLng("Selverix.t2.lng", CApp.getAppName_senselink() & " Language File, File Version 1.00")))
         Assert.False(is_lng_file_header_ok(writeLng("Selverix.t3.lng", "SelveRix Settings File, File Version 1.00")))
         Assert.False(is_lng_file_header_ok(IO.Path.Combine(myPath.Path_language, "missing.lng")))
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub CaptionLookupGivesNothingForAMissingKeyAndTheTextOtherwise()
+        OnUi(Sub()
         mySettings.lngSelection = enumLngSelection.Lng
         registerCaption("97.1.0", "Text")
         Assert.Equal("Text", getCaption("97.1.0"))
         Assert.Null(getCaption("97.2.0"))
         Assert.Null(getCaption(Nothing))
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub P1_LanguageFileTakesOverOnlyRegisteredKeys()
+        OnUi(Sub()
         mySettings.lngSelection = enumLngSelection.Lng
         registerCaption("97.3.0", "Settings")
         Dim f = writeLng("Selverix.de.lng", makeFileTypeString_language(), "97.3.0=Einstellungen", "97.4.0=Unbekannt")
         load_strings_from_lngFile(f, False)
         Assert.Equal("Einstellungen", getCaption("97.3.0"))
         Assert.Null(getCaption("97.4.0"))
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub P4_SavedCaptionTableIsALanguageFileThatLoadsBack()
+        OnUi(Sub()
         mySettings.lngSelection = enumLngSelection.Lng
         mySettings.LngFileName = ""
         registerCaption("97.5.0", "Edited caption")
@@ -54,10 +60,12 @@ Public Class AppSettingsTests
         registerCaption("97.5.0", "changed")
         load_strings_from_lngFile(f, False)
         Assert.Equal("Edited caption", getCaption("97.5.0"))
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub P2_ColumnOrderWrittenByOptionsReachesTheListKeys()
+        OnUi(Sub()
         ' FormOptions stores the display order as a key string; the alert list reorders its columns by it.
         mySettings.DisplayItemSequenceAlertList = "AT,AN,sn,XX"
         Assert.Equal({"AT", "AN", "sn"}, New CItemSequenceAlertListDisplay().getAllItemKeys())
@@ -65,10 +73,12 @@ Public Class AppSettingsTests
         ' The receivers accept the broadcast when its parameter is their own MenuID (their form ID).
         Assert.Equal(CInt(FormID.FID_ALERTLIST), CInt(MenuID.MID_GOTO_ALERTLIST))
         Assert.Equal(CInt(FormID.FID_MEMORY), CInt(MenuID.MID_GOTO_MEMORY))
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub P3_UpdateIntervalDecidesTheCheck()
+        OnUi(Sub()
         mySettings.ProgramUpdateInterval = CConstants.ProgramUpdateInterval.Never
         Assert.False(mySettings.isProgramUpdateCheckRequired())
         mySettings.ProgramUpdateInterval = CConstants.ProgramUpdateInterval.Weekly
@@ -76,10 +86,12 @@ Public Class AppSettingsTests
         Assert.True(mySettings.isProgramUpdateCheckRequired())
         mySettings.SetProgramUpdateLastCheck()
         Assert.False(mySettings.isProgramUpdateCheckRequired())
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub M4_DroppedFilesAreCheckedByTheirHeaders()
+        OnUi(Sub()
         Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "appset-drop")
         IO.Directory.CreateDirectory(dir)
         Dim apr = IO.Path.Combine(dir, "p.apr")
@@ -93,12 +105,15 @@ Public Class AppSettingsTests
         Assert.False(is_lng_file_header_ok(lng))
         Assert.Equal("showInSettings.cfg", myPath.get_fileName_showInSettings())
         Assert.Equal(IO.Path.GetDirectoryName(CPath.get_fullFileName_MySettings()), IO.Path.GetDirectoryName(myPath.get_fullFileName_showInSettings()))
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub M5_LogFileRecordsTheMessages()
+        OnUi(Sub()
         myLogFile.Log_msg("appset log line")
         Assert.Contains("appset log line", IO.File.ReadAllText(myLogFile.Filename()))
         Assert.Equal(".log", IO.Path.GetExtension(myLogFile.Filename()))
+        End Sub)
     End Sub
 End Class

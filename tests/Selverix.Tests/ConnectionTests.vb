@@ -1,6 +1,5 @@
 ' The connection page, the command layer, the serial monitor and the remote control against the
 ' reader stand-in (stubs/ReaderStandIn) on a free port of 127.0.0.1.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 <Collection("reader")>
 Public Class ConnectionTests
     Implements IDisposable
@@ -9,25 +8,27 @@ Public Class ConnectionTests
     Private ReadOnly port As Integer
 
     Public Sub New()
-        ' Form1 creates the connection page, which joins Connection.DataReceived to RxMachine, and the status bar.
-        If myForm1 Is Nothing Then
-            Dim f As New Form1
-            f.Show()
-        End If
-        ' Manual mode, as the user picks it on the connection page; auto mode would take the port back.
-        myAppSettings.ConnectionMode = CAppSettings.enumConnectionMode.cmManual
+        ' The main window's connection page joins Connection.DataReceived to RxMachine; another class may have left it connected.
+        OnUi(Sub()
+            MainWindow()
+            Disconnect()
+            ' Manual mode, as the user picks it on the connection page; auto mode would take the port back.
+            myAppSettings.ConnectionMode = CAppSettings.enumConnectionMode.cmManual
+        End Sub)
         port = reader.Start(0)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        myConnection.Disconnect()
+        OnUi(Sub() myConnection.Disconnect())
         reader.Stop()
     End Sub
 
+    ''' <summary>The connection layer alone, as the connection page's manual TCP connect uses it (its timer checks the link by MyConnectionSettings).</summary>
     Private Function connectTcp(p As Integer) As Boolean
         myConnection.ConnectionSettings = New CConnectionSettings With {
             .ConnectionType = Connection.enumCONNECTIONTYPES.conWINSOCKTCP, .RemoteHost = "127.0.0.1", .RemotePort = p}
-        Return myConnection.Connect(True)
+        If myConnection.Connect(True) Then MyConnectionSettings = myConnection.ConnectionSettings
+        Return myConnection.Connected
     End Function
 
     Private Function received(word As String) As Integer
@@ -38,63 +39,71 @@ Public Class ConnectionTests
 
     <Fact>
     Public Sub C1_TcpConnectIdentifiesTheReaderAndRepeatsTheKeepAlive()
+        OnUi(Sub()
         reader.State.Params("7|5") = "6"
         Assert.True(connectTcp(port))
         Assert.Equal(0, myReaderVersion.GetVersion())
         Assert.Equal(ReaderVersion.ReaderModelConstants.AWR300, myReaderVersion.ReaderModel)
         Assert.Equal("12345678", myReaderVersion.SerialNumber(False))
-        get_reader_switch_off_time()
-        Assert.Equal(6, connectionRequestInterval)
-        ' The connection page calls this every second; 6 s gives a request every 2 calls.
-        For i = 1 To 2 : make_connection_request() : Next
-        Assert.Equal(2, received("[XGPARV|7|5]"))
+        ' The connection page calls make_connection_request every second; here the test calls it, so its timer rests.
+        myFormConnection.StopTimer()
+        Try
+            get_reader_switch_off_time()
+            Assert.Equal(6, connectionRequestInterval)
+            ' 6 s gives a request every 2 calls.
+            For i = 1 To 2 : make_connection_request() : Next
+            Assert.Equal(2, received("[XGPARV|7|5]"))
+        Finally
+            myFormConnection.StartTimer()
+        End Try
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub C1_NothingListeningGivesTheProgramsErrorAndNoHang()
+        OnUi(Sub()
         Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         probe.Start()
         Dim free = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
         probe.Stop()
         ' openTCP shows the socket error in a message box; a timer closes it as the user would.
-        Dim boxes = 0
-        Dim t As New Windows.Forms.Timer With {.Interval = 300, .Enabled = True}
-        AddHandler t.Tick, Sub()
-                               For Each f In Application.OpenForms.Cast(Of Form).ToList()
-                                   If f.GetType.Name = "MessageBoxForm" Then boxes += 1 : f.Close()
-                               Next
-                           End Sub
+        Dim boxes As New List(Of String)
         Dim sw = Diagnostics.Stopwatch.StartNew()
-        Assert.False(connectTcp(free))
-        t.Dispose()
-        Assert.Equal(1, boxes)
+        Using t = CloseNextMessage(boxes)
+            Assert.False(connectTcp(free))
+        End Using
+        Assert.Equal({"MessageBoxForm"}, boxes)
         Assert.False(myConnection.Connected)
         Assert.True(sw.ElapsedMilliseconds < 10000)
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub C4_DisconnectEndsCommands()
-        Assert.True(connectTcp(port))
+        OnUi(Sub()
+        Connect(reader)
         myConnection.Disconnect()
         Assert.False(myConnection.Connected)
         Assert.Equal(1, myConnection.SendData(1, 2))
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub C2_SerialOpenOnAPseudoTerminalFailsUnderMono()
+        OnUi(Sub()
         myConnection.ConnectionSettings = New CConnectionSettings With {
             .ConnectionType = Connection.enumCONNECTIONTYPES.conCOMPORT, .Portname = "/dev/ptmx", .Baudrate = 115200}
         Dim ex = Record.Exception(Function() myConnection.Connect(True))
         Assert.False(myConnection.Connected)
         Assert.NotNull(ex)
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub M6_SerialMonitorShowsWhatGoesOutAndComesIn()
-        Assert.True(connectTcp(port))
-        Dim parent As New Windows.Forms.Form
-        parent.Show()
-        mySerialMonitor.Open(parent)
+        OnUi(Sub()
+        Connect(reader)
+        mySerialMonitor.Open(myForm1) ' as Form1's menu opens it
         Try
             Assert.Equal(3, CInt(sendCommand("CSV")))
             Dim box = Application.OpenForms.OfType(Of FormSerialMonitor).Single().TextBoxMonitor
@@ -104,13 +113,14 @@ Public Class ConnectionTests
             Assert.Contains("[CSVOK]", box.Text)
         Finally
             mySerialMonitor.Close()
-            parent.Close()
         End Try
+        End Sub)
     End Sub
 
-    <Fact(Skip:="In the test host the remote display stays unpainted within 2 s (the program run paints it); not yet found")>
+    <Fact>
     Public Sub X1_RemoteControlMirrorsTheScreenAndKeysChangeIt()
-        Assert.True(connectTcp(port))
+        OnUi(Sub()
+        Connect(reader)
         Assert.Equal(0, myReaderVersion.GetVersion())
         Dim before As Bitmap = Nothing, after As Bitmap = Nothing, readerWindow As FormReader_base = Nothing
         Dim ticks = 0
@@ -149,10 +159,12 @@ Public Class ConnectionTests
                 If before.GetPixel(x, y) <> after.GetPixel(x, y) Then changed += 1
             Next : Next
         Assert.True(changed > 100)
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub C5_PortListShowsACComLinkInTheWorkingFolder()
+        OnUi(Sub()
         Dim link = IO.Path.Combine(IO.Directory.GetCurrentDirectory(), "COM97")
         Dim before = getPortNamesFromPortList(getSerialPortlist())
         Assert.DoesNotContain("COM97", before)
@@ -163,19 +175,23 @@ Public Class ConnectionTests
             IO.File.Delete(link)
         End Try
         Assert.DoesNotContain("COM97", getPortNamesFromPortList(getSerialPortlist()))
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub Rule_ErrorReplyAndEchoMismatch()
-        Assert.True(connectTcp(port))
+        OnUi(Sub()
+        Connect(reader)
         ' The stand-in answers an unknown word with its echo and [WORDERROR].
         Assert.Equal(modCommands.enumCommandResult.result_ErrorReceived, sendCommand("XNOSUCH"))
         ' The tokenizer drops the CR of the echo, so it no longer matches the line sent.
         Assert.Equal(modCommands.enumCommandResult.result_ErrorTransmit, sendCommand("XSNCFG", "0", "", "a" & vbCr & "b"))
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub Rule_DleFrameChecksumAndAnswer()
+        OnUi(Sub()
         ' A frame read back through the program's own parser has checksum 0 and the payload intact,
         ' escapes included (STX 2, ETX 3, DLE 16 inside the payload).
         Dim frame = myDleMachine.dle_buildFrame(9, 2, 3, 16)
@@ -185,9 +201,10 @@ Public Class ConnectionTests
         Dim crc As Byte = 0
         For i = 0 To frame.Length - 2 : crc = ReaderStandIn.Reader.Crc8(crc, frame(i)) : Next
         Assert.Equal(CByte(0), crc)
-        Assert.True(connectTcp(port))
+        Connect(reader)
         Dim version As String = ""
         Assert.Equal(14, myDleMachine.send_getFwVersion(version))
         Assert.False(String.IsNullOrEmpty(version))
+        End Sub)
     End Sub
 End Class

@@ -1,16 +1,14 @@
 ' Recorded data, link list and alert list through the program's own classes: reader jobs against the stand-in, file rules.
 Public Class DataPagesTests
 
-    <Fact(Skip:="Hangs in the test host: the first sendCommand gets no reply there (the connection's Forms timer does not tick without the program's message loop); the same jobs work in the GUI")>
+    <Fact>
     Public Sub ReaderJobsOfTheDataPages()
+        OnUi(Sub()
         Dim reader As New ReaderStandIn.Reader("AWR300")
-        Dim port = reader.Start(0)
-        Dim joiner As New FormConnection(MenuID.MID_GOTO_CONNECTION)' joins myConnection.DataReceived to myRxMachine, as the program does
-
-        Dim h = joiner.Handle ' the connection's timer and the joiner run on this thread's message queue
+        reader.Start(0)
+        Dim shown = myAppSettings.EidDisplayFormat
         Try
-            myConnection.ConnectionSettings = New CConnectionSettings With {.ConnectionType = Connection.enumCONNECTIONTYPES.conWINSOCKTCP, .RemoteHost = "127.0.0.1", .RemotePort = port}
-            Assert.True(myConnection.Connect(True))
+            Connect(reader) ' the main window's connection page joins myConnection.DataReceived to myRxMachine
             ' D1: the group list, one CMemoryGroup per line, with the count XGGROUP must return.
             Assert.True(sendCommand("XGGROUPS") > 2)
 
@@ -28,6 +26,8 @@ Public Class DataPagesTests
             mg.addData(myRxMachine.SubItemsList)
 
             Assert.Equal(mg.CountExpected, mg.Count)
+            ' Eid is shown in the display format chosen in the options; the ISO 24631 form has all 22 digits.
+            myAppSettings.EidDisplayFormat = CAppSettings.enumEidFormats.ISO24631
             Assert.Equal(22, mg.GetRecord(0).Eid.Length)
             CReaderCommands.set_download_format(oldFormat)
             Assert.Equal(CInt(oldFormat), CReaderCommands.get_eid_download_format())
@@ -58,14 +58,16 @@ Public Class DataPagesTests
             Next
             Assert.Equal("Sold", reader.State.Alerts(3))
         Finally
-            myConnection.Disconnect()
-            joiner.Dispose()
+            myAppSettings.EidDisplayFormat = shown
+            Disconnect()
             reader.Stop()
         End Try
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub ListsSurviveTheirFilesAndRefuseOtherTypes()
+        OnUi(Sub()
         Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "data-tests-" & Guid.NewGuid.ToString("N"))
         IO.Directory.CreateDirectory(dir)
         Dim links As New CLinkList
@@ -85,5 +87,6 @@ Public Class DataPagesTests
         header.ReadFileHeader()
         Assert.Equal(CAlertList.makeFileTypeString_alertList(), header.FileType)
         IO.Directory.Delete(dir, True)
+        End Sub)
     End Sub
 End Class

@@ -4,7 +4,7 @@ Public Class ExcelExportTests
     ''' <summary>Runs the export and returns the lines of the file the stand-in wrote, without its first line.</summary>
     Private Shared Function exportedLines(export As Action) As String()
         ' The progress window that the exports show is centred on the main window, as in the program.
-        If myForm1 Is Nothing OrElse myForm1.IsDisposed Then myForm1 = New Form1 ' StartTests closes its own
+        MainWindow()
         Dim folder = CPath.getSelverixDataPath()
         Dim before = If(IO.Directory.Exists(folder), IO.Directory.GetFiles(folder, "Excel *.txt"), New String() {})
         export()
@@ -16,7 +16,7 @@ Public Class ExcelExportTests
 
     <Fact>
     Public Sub D5_SelectedGroupsFollowTheMemoryExportSequence()
-        If myFormMemory Is Nothing Then myFormMemory = New FormMemory(MenuID.MID_GOTO_MEMORY)
+        OnUi(Sub()
         mySettings.ExportItemSequenceMemory = "VID,sn,EID,AT,DATE"
         mySettings.ExportColumnHeaderMemory = True
         Dim day = New Date(2024, 2, 1).ToShortDateString()
@@ -37,10 +37,12 @@ Public Class ExcelExportTests
                           String.Join(vbTab, "Cow 1", "9820001", "Vaccinate", day),
                           String.Join(vbTab, "Cow 2", "9820002", "", day)}, lines)
         End With
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub T7_TaskListFollowsTheTaskDataExportSequence()
+        OnUi(Sub()
         mySettings.ExportItemSequenceTaskData = "TDR,SN"
         mySettings.ExportColumnHeaderTaskData = True
         Dim lv As New Windows.Forms.ListView
@@ -53,5 +55,6 @@ Public Class ExcelExportTests
         Dim lines = exportedLines(Sub() modExcel.export_listView(lv, mySettings.ExportColumnHeaderTaskData, New CItemSequenceTaskDataExport().getSnCopyPos()))
 
         Assert.Equal({"EID" & vbTab & "Weight", "9820001" & vbTab & "31.5" & vbTab & "1", "9820002" & vbTab & "40" & vbTab & "2"}, lines)
+        End Sub)
     End Sub
 End Class

@@ -1,18 +1,7 @@
 ' M1: the main window as the program starts it (splash, side menu, start page) and every page it
 ' opens; the settings written through INIAccess on close and read back on the next start.
 
-' The test classes share the program's globals (myForm1, the pages); they run one after another.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 Public Class StartTests
-
-    Private Shared Sub Pump(ms As Integer)
-        Dim t = Date.Now.AddMilliseconds(ms)
-        While Date.Now < t
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-    End Sub
 
     Private Shared Sub Click(c As Control)
         c.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
@@ -21,17 +10,9 @@ Public Class StartTests
 
     <Fact>
     Public Sub MainWindowShowsStartPageAndOpensEveryPage()
-        myAppSettings.FeatureTasksEnabled = True ' as with -tdd or a task project: all eight pages
-        If myForm1 IsNot Nothing Then
-            ' A main window made by another test class (never loaded) would still take the shared
-            ' broadcasts through its WithEvents field and throw on its empty side menu.
-            GetType(Form1).GetProperty("broadcaster", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(myForm1, Nothing)
-            myForm1.Dispose()
-        End If
-        Dim f As New Form1
-        f.Show()
-        Pump(4000) ' the splash screen closes after 1.5 s
-        Assert.Same(myFormStartPage, f.ActiveMdiChild)
+        OnUi(Sub()
+        Dim f = MainWindow() ' shown as the program starts it, with all eight pages
+        Assert.True(StartPageShownAtStart) ' recorded when the main window was first started
         For Each d In {myPath.Path_alertList, myPath.Path_linkList, myPath.Path_memory, myPath.Path_configuration, myPath.Path_language, myPath.Path_log, myPath.Path_taskDefinitions, myPath.Path_fwUpdates}
             Assert.True(IO.Directory.Exists(d), d)
         Next
@@ -63,12 +44,13 @@ Public Class StartTests
             Assert.Same(myFormAlertList, f.ActiveMdiChild)
             Click(p.Item2)
         Next
-        f.Close()
-        Pump(300)
+        Click(f.Label_iconHome)
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub SettingsAreWrittenAndReadBack()
+        OnUi(Sub()
         Dim ini = IO.Path.Combine(IO.Path.GetTempPath(), "selverix-start-" & Guid.NewGuid().ToString("N") & ".ini")
         Dim s As New CMySettings With {.IniFileName = ini}
         s.MainWindowPosLeft = 123 : s.MainWindowPosTop = 45 : s.MainWindowSizeWidth = 900 : s.MainWindowSizeHeight = 700
@@ -83,5 +65,6 @@ Public Class StartTests
         Assert.Equal("Kuh ä", r.GeneratedVidsPrefix)
         Assert.Equal("10.0.0.7", INIRead(ini, "Connection", CMySettings.INIKEY_CONNECTION_HOST_IP_ADDRESS))
         IO.File.Delete(ini)
+        End Sub)
     End Sub
 End Class

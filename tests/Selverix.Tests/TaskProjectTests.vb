@@ -27,22 +27,11 @@ Public Class TaskProjectTests
 
     Private Shared ReadOnly Weigh() As String = {"EID,7", "Weight,2", "Colour,51", "Treatment,1"}
 
-    ''' <summary>Connects myConnection to a new stand-in as FormConnection does; FormConnection feeds myRxMachine.</summary>
+    ''' <summary>A new stand-in, connected on the main window's connection page (which feeds myRxMachine).</summary>
     Private Shared Function Connect() As ReaderStandIn.Reader
         Dim reader As New ReaderStandIn.Reader("AWR300")
-        Dim port = reader.Start(0)
-        If myStatusBar Is Nothing Then
-            Dim strip As New StatusStrip
-            For Each key In {"StatusLabelPort", "StatusLabelVersion", "StatusLabelStatus", "StatusLabelPlaceHolderProgressBar"}
-                strip.Items.Add(New ToolStripStatusLabel With {.Name = key})
-            Next
-            strip.Items.Add(New ToolStripProgressBar With {.Name = "ProgressBar1"})
-            myStatusBar = New CStatusBar(strip, New Label)
-        End If
-        If myFormConnection Is Nothing Then myFormConnection = New FormConnection(MenuID.MID_GOTO_CONNECTION)
-        myConnection.ConnectionSettings = New CConnectionSettings With {
-            .ConnectionType = Connection.enumCONNECTIONTYPES.conWINSOCKTCP, .RemoteHost = "127.0.0.1", .RemotePort = port}
-        Assert.True(myConnection.Connect(True))
+        reader.Start(0)
+        TestProgram.Connect(reader)
         Assert.Equal(0, myReaderVersion.GetVersion())
         Return reader
     End Function
@@ -60,6 +49,7 @@ Public Class TaskProjectTests
 
     <Fact>
     Public Sub LoadsTasksAndListsAndRefusesOtherFiles()
+        OnUi(Sub()
         LoadProject(Weigh)
         Assert.Equal("Weigh", myTaskProject.Tasks(0).Name)
         Assert.Equal({0}, myTaskProject.Tasks(0).getSelectionLists().ToArray())
@@ -67,6 +57,7 @@ Public Class TaskProjectTests
         Dim other = IO.Path.GetTempFileName()
         IO.File.WriteAllText(other, "[Settings]" & vbCrLf & "A=1" & vbCrLf)
         Assert.Equal(3, CTaskProject.check_fileHeader_taskProject(other))
+        End Sub)
     End Sub
 
     <Theory>
@@ -77,13 +68,16 @@ Public Class TaskProjectTests
     <InlineData("Fields following a record loop are not allowed", "Rec,83", "EID,7", "End,82", "Weight,2")>
     <InlineData("references undefined selection list #5", "EID,7", "Colour,51,5")>
     Public Sub SyntaxCheckReportsTheBrokenRule(expected As String, ParamArray fields() As String)
+        OnUi(Sub()
         LoadProject(fields)
         Assert.False(CBool(is_ok_TaskSyntax(myTaskProject.Tasks(0))))
         Assert.Contains(expected, taskErrorString)
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub ConditionWithEqualFieldsPassesOnlyAsIsNull()
+        OnUi(Sub()
         LoadProject(Weigh)
         Dim task = myTaskProject.Tasks(0)
         task.Fields()(1).CondNew = 2
@@ -92,10 +86,12 @@ Public Class TaskProjectTests
         task.Conditions()(2).Operation = 0
         Assert.False(CBool(is_ok_TaskSyntax(task)))
         Assert.Contains("invalid condition reference", taskErrorString)
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub UploadPutsTasksAndListsIntoTheReader()
+        OnUi(Sub()
         LoadProject(Weigh)
         Dim reader = Connect()
         Try
@@ -111,13 +107,15 @@ Public Class TaskProjectTests
                 Assert.Equal({"Blue", "B"}, reader.State.SelectionLists(0).Entries(2))
             End SyncLock
         Finally
-            myConnection.Disconnect()
+            Disconnect()
             reader.Stop()
         End Try
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub BrokenTaskIsNotSent()
+        OnUi(Sub()
         LoadProject("Rounds,81", "EID,7")
         Dim reader = Connect()
         Try
@@ -126,13 +124,15 @@ Public Class TaskProjectTests
                 Assert.DoesNotContain(reader.State.Received, Function(l) l.StartsWith("[CIN"))
             End SyncLock
         Finally
-            myConnection.Disconnect()
+            Disconnect()
             reader.Stop()
         End Try
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub EditedListIsSentAndWrittenBack()
+        OnUi(Sub()
         Dim file = LoadProject(Weigh)
         Dim list = myTaskProject.findSelectionList(0)
         list.Add(New CSelectionListEntry("Black", "K"))
@@ -148,7 +148,7 @@ Public Class TaskProjectTests
                 Assert.Equal({"Blue", "Black", "Yellow"}, reader.State.SelectionLists(0).Entries.Values.Select(Function(e) e(0)).ToArray())
             End SyncLock
         Finally
-            myConnection.Disconnect()
+            Disconnect()
             reader.Stop()
         End Try
         myTaskProject.SaveProject()
@@ -157,19 +157,17 @@ Public Class TaskProjectTests
         again.LoadFromFile(file)
         Assert.Equal({"Blue", "Black", "Yellow"}, again.findSelectionList(0).Items.Select(Function(e) e.DisplayString).ToArray())
         Assert.Equal("Weigh", again.Tasks(0).Name)
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub TaskDataComesIntoOneTabPerTaskAndIsErased()
+        OnUi(Sub()
         LoadProject(Weigh)
         Dim reader = Connect()
         Try
             Assert.True(UploadAll() >= 0)
-            ' The strings Form1.initStringsAndCaptions registers; the tab's status bar reads one.
-            captionTable = New SortedDictionary(Of String, String)
-            registerStrings()
-            captionTable_english = New SortedDictionary(Of String, String)(captionTable)
-            Dim form As New FormTaskDefs(MenuID.MID_GOTO_TASKS)
+            Dim form = myFormTaskdefs ' the tasks page of the main window
             Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
             Dim taskList = CType(GetType(FormTaskDefs).GetMethod("getTaskList", flags).Invoke(form, Nothing), List(Of CTaskDescription))
             Assert.Equal({0}, taskList.Select(Function(d) d.taskIndex).ToArray())
@@ -185,9 +183,10 @@ Public Class TaskProjectTests
             Assert.True(sendCommand("CEW") >= 0)
             Assert.Equal(0, getTaskList_count(form, flags))
         Finally
-            myConnection.Disconnect()
+            Disconnect()
             reader.Stop()
         End Try
+        End Sub)
     End Sub
 
     Private Shared Function getTaskList_count(form As FormTaskDefs, flags As Reflection.BindingFlags) As Integer

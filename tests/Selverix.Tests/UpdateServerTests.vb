@@ -52,9 +52,7 @@ Public Class UpdateServerTests
 
     Private ReadOnly server As StaticFileServer
     Private ReadOnly work As String = IO.Path.Combine(IO.Path.GetTempPath(), "selverix-update-" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly oldIni As String = mySettings.IniFileName
-    Private ReadOnly oldUpdates As String = myPath.Path_fwUpdates
-    Private ReadOnly oldContext As Threading.SynchronizationContext = Threading.SynchronizationContext.Current
+    Private oldIni, oldUpdates As String, oldContext As Threading.SynchronizationContext
 
     Public Shared Function ServerFolder() As String
         Dim d = AppDomain.CurrentDomain.BaseDirectory
@@ -64,22 +62,28 @@ Public Class UpdateServerTests
         Return IO.Path.Combine(d, "stubs", "update-server")
     End Function
 
-    ''' <summary>Each test gets its own settings INI and updates folder, the server, and no sync context (WebClient events then come on pool threads).</summary>
+    ''' <summary>Each test gets its own settings INI and updates folder, the server, and no sync context on the UI thread (WebClient events then come on pool threads).</summary>
     Public Sub New()
         IO.Directory.CreateDirectory(IO.Path.Combine(work, "updates"))
         server = New StaticFileServer(ServerFolder())
-        Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
-        mySettings.IniFileName = IO.Path.Combine(work, "Selverix.ini")
-        myPath.Path_fwUpdates = IO.Path.Combine(work, "updates")
-        INIAccess.INIWrite(mySettings.IniFileName, "Update", "versionURL", server.Url & "SelveRixVersion.txt")
-        INIAccess.INIWrite(mySettings.IniFileName, "Update", "FirmwareList", server.Url & "firmware/FirmwareList.txt")
+        OnUi(Sub()
+            oldContext = Threading.SynchronizationContext.Current
+            Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
+            oldIni = mySettings.IniFileName : oldUpdates = myPath.Path_fwUpdates
+            mySettings.IniFileName = IO.Path.Combine(work, "Selverix.ini")
+            myPath.Path_fwUpdates = IO.Path.Combine(work, "updates")
+            INIAccess.INIWrite(mySettings.IniFileName, "Update", "versionURL", server.Url & "SelveRixVersion.txt")
+            INIAccess.INIWrite(mySettings.IniFileName, "Update", "FirmwareList", server.Url & "firmware/FirmwareList.txt")
+        End Sub)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         server.Dispose()
-        mySettings.IniFileName = oldIni
-        myPath.Path_fwUpdates = oldUpdates
-        Threading.SynchronizationContext.SetSynchronizationContext(oldContext)
+        OnUi(Sub()
+            mySettings.IniFileName = oldIni
+            myPath.Path_fwUpdates = oldUpdates
+            Threading.SynchronizationContext.SetSynchronizationContext(oldContext)
+        End Sub)
         Try
             IO.Directory.Delete(work, True)
         Catch ex As Exception
@@ -115,6 +119,7 @@ Public Class UpdateServerTests
 
     <Fact>
     Public Sub U1_NewerVersionOnTheServerIsOfferedAndTheSameIsNot()
+        OnUi(Sub()
         Dim au = checkVersion("SelveRixVersion.txt")
         Assert.Equal("1.0.1.0", au.RemoteVersionInfo())
         Assert.True(au.isNewVersionAvailable())
@@ -123,10 +128,12 @@ Public Class UpdateServerTests
         Assert.True(same.isRemoteVersionInfoAvailable())
         Assert.False(same.isNewVersionAvailable())
         Assert.True(same.isMyVersionUpToDate())
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub U2_PackageIsCheckedUnzippedAndItsInstallerStartedOnClose()
+        OnUi(Sub()
         Dim au = checkVersion("SelveRixVersion.txt")
         Assert.Equal(server.Url & "SelveRixSetup.zip", au.RemoteSetupZipFile())
         Assert.True(downloadPackage(au))
@@ -140,17 +147,21 @@ Public Class UpdateServerTests
             CSoftwareUpdate.clearProgramUpdateRequest()
         End Try
         Assert.Contains("installer stand-in started", IO.File.ReadAllText(IO.Path.Combine(au.LocalAutoSetupPath, "installer-stand-in.log")))
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub U2_WrongPackageIdInstallsNothing()
+        OnUi(Sub()
         Dim au = checkVersion("SelveRixVersion-badid.txt")
         Assert.False(downloadPackage(au))
         Assert.False(IO.File.Exists(au.LocalSetupExeFile))
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub U3_BackgroundFirmwareDownloadKeepsOnlyFilesThatPassTheChecks()
+        OnUi(Sub()
         Dim fl As New CFirmwareList
         fl.DownloadNewFirmware()
         Dim field = GetType(CFirmwareList).GetField("_downloader", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
@@ -171,10 +182,12 @@ Public Class UpdateServerTests
             Threading.Thread.Sleep(50)
         End While
         Assert.Equal({"bt53h_V1.25.bin", "wf63_V2.05.bin"}, again.FileList().Select(Function(f) f.Filename).ToArray())
+        End Sub)
     End Sub
 
     <Fact>
     Public Sub U4_UpdateFilesAreChosenFromTheUpdatesFolderAndAnExeUpdaterRuns()
+        OnUi(Sub()
         Dim upd = myPath.Path_fwUpdates
         For Each n In {"awr300_V2.20.bl", "bt53h_V1.30.bin", "wf63_V2.10.bin", "wf43_V2.10.bin"}
             IO.File.Copy(IO.Path.Combine(ServerFolder(), "firmware", n), IO.Path.Combine(upd, n))
@@ -206,6 +219,7 @@ Public Class UpdateServerTests
             Assert.Equal("Update finished with success.", run.Invoke(dlg, {IO.Path.Combine(upd, "awr300_V2.30.exe")}))
             Assert.Contains("installer stand-in started", IO.File.ReadAllText(IO.Path.Combine(upd, "installer-stand-in.log")))
         End Using
+        End Sub)
     End Sub
 End Class
 
