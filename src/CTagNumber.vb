@@ -133,7 +133,7 @@ Public Function strNLIS() As String
 End Function
 
 Public Function strHEX() As String
-    Return (String.Format("{0:X16}", m_tagNumber64))
+    Return (String.Format("{0:X16}", TagNumber64()))
 End Function
 
 Public Function str4002() As String
@@ -257,7 +257,7 @@ Private Sub strIso24631ToTagNumber(ByVal strIso24631 As String)
 End Sub
 
 Public Function TagNumber64() As ULong
-    Return (m_tagNumber64)
+    Return (If(m_animalFlag, 1UL, 0UL) << 63) Or (CULng(m_retaggingCounter) << 60) Or (CULng(m_speciesCode) << 55) Or (CULng(m_reservedZone) << 49) Or (If(m_dataBlockPresent, 1UL, 0UL) << 48) Or (CULng(m_countryCode) << 38) Or m_nationalIdentificationCode
 End Function
 
 ''' <summary>

@@ -40,6 +40,16 @@ Public Class DataRulesTests
         Next
         Assert.Null(CTag.NewFromString("98200012345670x"))
         Assert.Null(CTag.NewFromString("1234567890123")) ' 13 digits: no form fits
+        ' A number typed into the tag editor (country code and NIC set on a null tag) is the same
+        ' 64-bit number as the parsed one, so the list finds it when the import brings it again.
+        Dim edited As New CTag("0000000000000000000000")
+        edited.Tagnumber.AnimalFlag = True
+        edited.Tagnumber.CountryCode = 982
+        edited.Tagnumber.Nic = 123456701
+        Dim list As New CLinkList()
+        list.Add(edited)
+        Assert.Same(edited, list.findTagnumber(CTag.NewFromString("982 000123456701")))
+        Assert.Equal("8000F580075BCCBD", edited.Tagnumber.strHEX())
         ' A record with a shorter EID keeps the raw text.
         Dim rec As New CMemoryRecord(1, "12345", "", "14122026", "091512", "", "FDXB")
         Assert.Equal("12345", rec.strEid("FDXB", CAppSettings.enumEidFormats.ISO24631))
