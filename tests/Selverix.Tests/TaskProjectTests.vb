@@ -27,14 +27,19 @@ Public Class TaskProjectTests
 
     Private Shared ReadOnly Weigh() As String = {"EID,7", "Weight,2", "Colour,51", "Treatment,1"}
 
-    ''' <summary>A new stand-in, connected on the main window's connection page (which feeds myRxMachine).</summary>
-    Private Shared Function Connect() As ReaderStandIn.Reader
+    ''' <summary>Runs the body with a new stand-in, connected on the main window's connection page (which feeds myRxMachine); disconnects and stops it after.</summary>
+    Private Shared Sub WithReader(body As Action(Of ReaderStandIn.Reader))
         Dim reader As New ReaderStandIn.Reader("AWR300")
         reader.Start(0)
-        TestProgram.Connect(reader)
+        Connect(reader)
         Assert.Equal(0, myReaderVersion.GetVersion())
-        Return reader
-    End Function
+        Try
+            body(reader)
+        Finally
+            Disconnect()
+            reader.Stop()
+        End Try
+    End Sub
 
     ''' <summary>What uploadAll sends: CIB, then each task that passes the check, then all lists.</summary>
     Private Shared Function UploadAll() As modCommands.enumCommandResult
@@ -93,8 +98,7 @@ Public Class TaskProjectTests
     Public Sub UploadPutsTasksAndListsIntoTheReader()
         OnUi(Sub()
         LoadProject(Weigh)
-        Dim reader = Connect()
-        Try
+        WithReader(Sub(reader)
             Assert.True(UploadAll() >= 0)
             SyncLock reader.State
                 Dim t = reader.State.Tasks(0)
@@ -106,10 +110,7 @@ Public Class TaskProjectTests
                 Assert.Equal("Colours", reader.State.SelectionLists(0).Name)
                 Assert.Equal({"Blue", "B"}, reader.State.SelectionLists(0).Entries(2))
             End SyncLock
-        Finally
-            Disconnect()
-            reader.Stop()
-        End Try
+        End Sub)
         End Sub)
     End Sub
 
@@ -117,16 +118,12 @@ Public Class TaskProjectTests
     Public Sub BrokenTaskIsNotSent()
         OnUi(Sub()
         LoadProject("Rounds,81", "EID,7")
-        Dim reader = Connect()
-        Try
+        WithReader(Sub(reader)
             UploadAll()
             SyncLock reader.State
                 Assert.DoesNotContain(reader.State.Received, Function(l) l.StartsWith("[CIN"))
             End SyncLock
-        Finally
-            Disconnect()
-            reader.Stop()
-        End Try
+        End Sub)
         End Sub)
     End Sub
 
@@ -141,16 +138,12 @@ Public Class TaskProjectTests
         Dim moved = list.Item(0)
         list.Items.RemoveAt(0) : list.Items.Add(moved)
         list.SetDirtyFlag()
-        Dim reader = Connect()
-        Try
+        WithReader(Sub(reader)
             Assert.True(myTaskProject.SendAllSelectionLists() >= 0)
             SyncLock reader.State
                 Assert.Equal({"Blue", "Black", "Yellow"}, reader.State.SelectionLists(0).Entries.Values.Select(Function(e) e(0)).ToArray())
             End SyncLock
-        Finally
-            Disconnect()
-            reader.Stop()
-        End Try
+        End Sub)
         myTaskProject.SaveProject()
         Assert.False(myTaskProject.GetListsDirtyFlag())
         Dim again As New CTaskProject
@@ -164,8 +157,7 @@ Public Class TaskProjectTests
     Public Sub TaskDataComesIntoOneTabPerTaskAndIsErased()
         OnUi(Sub()
         LoadProject(Weigh)
-        Dim reader = Connect()
-        Try
+        WithReader(Sub(reader)
             Assert.True(UploadAll() >= 0)
             Dim form = myFormTaskdefs ' the tasks page of the main window
             Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
@@ -182,10 +174,7 @@ Public Class TaskProjectTests
             Assert.Contains("Colour", IO.File.ReadAllText(file))
             Assert.True(sendCommand("CEW") >= 0)
             Assert.Equal(0, getTaskList_count(form, flags))
-        Finally
-            Disconnect()
-            reader.Stop()
-        End Try
+        End Sub)
         End Sub)
     End Sub
 
