@@ -109,6 +109,39 @@ Public Class AppSettingsTests
     End Sub
 
     <Fact>
+    Public Sub M4_DroppedFilesAreInstalledInTheDataFolder()
+        OnUi(Sub()
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "appset-drop-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(dir)
+        Dim lng = IO.Path.Combine(dir, "Selverix.m4.lng"), apr = IO.Path.Combine(dir, "m4herd.apr")
+        Dim cfg = IO.Path.Combine(dir, "showInSettings.cfg"), other = IO.Path.Combine(dir, "other.cfg")
+        IO.File.WriteAllText(lng, "[FileType]" & vbCrLf & "FileType=" & makeFileTypeString_language() & vbCrLf)
+        IO.File.WriteAllText(apr, "[Project]" & vbCrLf & "FileType=20562" & vbCrLf & "FileVersion=1" & vbCrLf)
+        Dim installedCfg = myPath.get_fullFileName_showInSettings()
+        IO.File.WriteAllText(cfg, If(IO.File.Exists(installedCfg), IO.File.ReadAllText(installedCfg), "") & "; m4" & vbCrLf)
+        IO.File.WriteAllText(other, "")
+        Dim shown As New List(Of String)
+        Dim closer = CloseNextMessage(shown)
+        Try
+            For Each f In {lng, apr, cfg, other}
+                ' as the window raises its DragDrop event for a file drop
+                GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(
+                    MainWindow(), {New DragEventArgs(New DataObject(DataFormats.FileDrop, {f}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)})
+                Pump(300)
+            Next
+            Assert.True(IO.File.Exists(IO.Path.Combine(myPath.Path_language, "Selverix.m4.lng")))
+            Assert.True(IO.File.Exists(IO.Path.Combine(myPath.Path_taskDefinitions, "m4herd.apr")))
+            Assert.Equal(IO.File.ReadAllText(cfg), IO.File.ReadAllText(installedCfg))
+            Assert.Single(shown) ' "Wrong file type!" for other.cfg, which is not copied
+            Assert.False(IO.File.Exists(IO.Path.Combine(IO.Path.GetDirectoryName(installedCfg), "other.cfg")))
+        Finally
+            closer.Stop()
+            IO.File.Delete(IO.Path.Combine(myPath.Path_taskDefinitions, "m4herd.apr"))
+        End Try
+        End Sub)
+    End Sub
+
+    <Fact>
     Public Sub M5_LogFileRecordsTheMessages()
         OnUi(Sub()
         myLogFile.Log_msg("appset log line")
