@@ -92,9 +92,11 @@ Public Class Connection
     ''' </summary>
     Public Overloads Function Connect(Optional throwPortOpenException As Boolean = False) As Boolean
         Me.bThrowPortOpenException = throwPortOpenException
-        Dim res As Boolean = Me.Reconnect
-        bThrowPortOpenException = False
-        Return res
+        Try
+            Return Me.Reconnect
+        Finally
+            bThrowPortOpenException = False
+        End Try
     End Function
     ''' <summary>
     ''' establishes a new connection according to the selected properties.

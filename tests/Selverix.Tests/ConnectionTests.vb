@@ -96,6 +96,8 @@ Public Class ConnectionTests
         Dim ex = Record.Exception(Function() myConnection.Connect(True))
         Assert.False(myConnection.Connected)
         Assert.NotNull(ex)
+        ' the throw lives only for that call: the auto-connect timer's Reconnect just fails
+        Assert.False(myConnection.Reconnect())
         End Sub)
     End Sub
 
