@@ -364,17 +364,16 @@ Public Class CMemoryRecord
         ' Each part is set by adding the difference from 0001-01-01 00:00:00. A part left at 0 for
         ' day, month or year falls below year 1, so Add throws and that part keeps its default.
         Try
-            stampTmp = stampTmp.AddDays(dDay - stampTmp.Day)
-        Catch ex As Exception
-        End Try
-        Try
-            ' The day is set first, so AddMonths limits it to the month's length in year 1; a day
-            ' of 31 with month 2 ends as the 28th.
             stampTmp = stampTmp.AddMonths(dMonth - stampTmp.Month)
         Catch ex As Exception
         End Try
         Try
             stampTmp = stampTmp.AddYears(dYear - stampTmp.Year)
+        Catch ex As Exception
+        End Try
+        Try
+            ' The day is set once year and month stand, so 29 February of a leap year stays the 29th.
+            stampTmp = stampTmp.AddDays(dDay - stampTmp.Day)
         Catch ex As Exception
         End Try
         Try

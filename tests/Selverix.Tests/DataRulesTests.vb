@@ -11,7 +11,7 @@ Public Class DataRulesTests
         ' Records: index, date, time, action, action plus, tag type, EID, VID, alert, extras.
         Dim lines As New ArrayList From {
             New String() {"1", "14122026", "091512", "0", "0", "FDXB", "1000000982000123456701", "Cow 1", "Vaccinate"},
-            New String() {"2", "14122026", "091552", "130", "0", "FDXB", "1000000982000123456702", "", "", "512.5"},
+            New String() {"2", "29022024", "091552", "130", "0", "FDXB", "1000000982000123456702", "", "", "512.5"},
             New String() {"3", "14122026", "091632", "0", "0"}}
         g.addFields(lines)
         Assert.Equal(2, g.Count()) ' the short line is dropped
@@ -21,6 +21,7 @@ Public Class DataRulesTests
         Assert.Equal("Vaccinate", r1.AlertString)
         Assert.Equal("982 000123456701", r1.strEid("FDXB", CAppSettings.enumEidFormats.NLIS))
         Assert.Equal("A0000000982000123456701", r1.strEid("FDXB", CAppSettings.enumEidFormats.ISO_long))
+        Assert.Equal(New DateTime(2024, 2, 29, 9, 15, 52), r2.GetTimeStamp())
         Assert.Equal("512.5", r2.jdWeight)
         Assert.False(r2.IsGroupSeparator)
         ' An empty EID marks a group separator (the XGMEM header line of a group).
