@@ -399,17 +399,7 @@ Partial Public Class FormReaderSettings
         printerShowExampleLine()
         showOutputFormatSettings()
 
-        Dim ctrl As Control
-        For Each ctrl In availableControls
-            Select Case True
-                Case TypeOf ctrl Is ucParComboBox2
-                    CType(ctrl, ucParComboBox2).updateControlValue()
-                Case TypeOf ctrl Is ucComboText
-                    CType(ctrl, ucComboText).updateControlValue()
-                Case Else
-                    'format of ctrl is unknown, do nothing
-            End Select
-        Next
+        comboValuesToControls()
         textValuesToControls()
 
         myStatusBar.setText_Status(If(bResult, SID.INFO_device_configuration_read_successfully, SID.ERROR_failed_to_read_device_configuration))
@@ -445,6 +435,20 @@ Partial Public Class FormReaderSettings
         menuItemUpdateWlan.Enabled = wFileCount > 0
 
         ButtonFirmwareUpdate.Enabled = (rFileCount + bFileCount + wFileCount) > 0
+    End Sub
+
+    Private Sub comboValuesToControls()
+        Dim ctrl As Control
+        For Each ctrl In availableControls
+            Select Case True
+                Case TypeOf ctrl Is ucParComboBox2
+                    CType(ctrl, ucParComboBox2).updateControlValue()
+                Case TypeOf ctrl Is ucComboText
+                    CType(ctrl, ucComboText).updateControlValue()
+                Case Else
+                    'format of ctrl is unknown, do nothing
+            End Select
+        Next
     End Sub
 
     Private Sub textValuesToControls()
@@ -577,6 +581,7 @@ Partial Public Class FormReaderSettings
             printerFormatValuesToControls()
             printerHeaderValuesToControls()
             showOutputFormatSettings()
+            comboValuesToControls()
         End If
     End Sub
     Private Sub SaveToFile()

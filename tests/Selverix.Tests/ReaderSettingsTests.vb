@@ -66,22 +66,49 @@ Public Class ReaderSettingsTests
         End Sub)
     End Sub
 
+    ''' <summary>Answers the next file dialog with the file name, as the user types it and presses Open.</summary>
+    Private Shared Function AnswerFileDialog(file As String) As Windows.Forms.Timer
+        Dim t As New Windows.Forms.Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               Dim dlg = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal)
+                               If dlg Is Nothing Then Return
+                               t.Stop()
+                               dlg.ActiveControl.Text = file ' the file name box has the focus
+                               dlg.AcceptButton.PerformClick()
+                           End Sub
+        t.Start()
+        Return t
+    End Function
+
     <Fact>
     Public Sub R4R5_SaveAndLoadSettingsFileAndRefuseAnotherModel()
         OnUi(Sub()
         Connect()
-        myReaderSettings.requestAllReaderSettings(True)
+        Dim page = myFormReaderSettings
+        reader.State.QuickMenu(4) = {"43", "Memory Info"}
+        page.updateGUI()
+        page.ButtonDownload.PerformClick()
         Dim n = Par(Of CParNum)(Function(p) True)
-        Dim q = myReaderSettings.Items.OfType(Of CParQMenu).First(Function(x) x.Index = 2)
-        Dim saved = n.Value, savedMenu = q.MenuId
+        Dim saved = n.Value
         Dim file = IO.Path.Combine(IO.Path.GetTempPath(), "settings-test.alSettings")
         myReaderSettings.saveToFile(file)
-        n.Value = "" : q.MenuId = 0
-        myReaderSettings.loadFromFile(file)
-        Assert.Equal(saved, n.Value)
-        Assert.Equal(savedMenu, q.MenuId)
+        ' The reader's slot 4 changes and is downloaded; then the file is loaded on the page.
+        reader.State.QuickMenu(4) = {"44", "Show Data"}
+        page.ButtonDownload.PerformClick()
+        Assert.Equal(44, page.UcComboText5.itemData)
+        n = Par(Of CParNum)(Function(p) p.Key = n.Key)
+        n.Value = ""
+        Using t = AnswerFileDialog(file)
+            page.MenuItemLoad.PerformClick()
+        End Using
+        Assert.Equal(saved, Par(Of CParNum)(Function(p) p.Key = n.Key).Value)
+        Assert.Equal(43, page.UcComboText5.itemData)
+        page.updateGUI()
+        page.ButtonUpload.PerformClick()
+        Assert.Equal({"43", "Memory Info"}, reader.State.QuickMenu(4))
         ' The same file made by another reader model is refused with the wrong-model message.
         IO.File.WriteAllText(file, IO.File.ReadAllText(file).Replace("AWR300", "APR600"))
+        n = Par(Of CParNum)(Function(p) p.Key = n.Key)
         n.Value = ""
         Dim shown As New List(Of String)
         Using t = CloseNextMessage(shown)
