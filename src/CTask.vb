@@ -331,7 +331,7 @@ Public Class CTask
         If UBound(us) >= pos Then opt.Name = us(pos)
         '/*** Pos 1: The option's download ***/
         pos = 1
-        If UBound(us) >= pos Then opt.Download = us(pos)
+        opt.Download = If(UBound(us) >= pos, us(pos), "")
     End Sub
 
     Private Sub readNumComp()

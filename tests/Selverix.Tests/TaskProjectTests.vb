@@ -115,6 +115,24 @@ Public Class TaskProjectTests
     End Sub
 
     <Fact>
+    Public Sub EmptyOptionIsNotSentAndTheOthersKeepTheirNumbers()
+        OnUi(Sub()
+        Dim file = LoadProject("EID,7", "Weight,2", "Colour,51", "Treatment,1,3")
+        IO.File.WriteAllText(file, IO.File.ReadAllText(file).Replace("Option3.1=Wormer,W1", "Option3.1=" & vbCrLf & "Option3.2=Wormer,W1"))
+        myTaskProject = New CTaskProject
+        myTaskProject.LoadFromFile(file)
+        WithReader(Sub(reader)
+            Assert.True(UploadAll() >= 0)
+            SyncLock reader.State
+                Dim opts = reader.State.Tasks(0).Fields(3).Options
+                Assert.Equal({0, 2}, opts.Keys.ToArray())
+                Assert.Equal({"Wormer", "W1"}, opts(2))
+            End SyncLock
+        End Sub)
+        End Sub)
+    End Sub
+
+    <Fact>
     Public Sub BrokenTaskIsNotSent()
         OnUi(Sub()
         LoadProject("Rounds,81", "EID,7")
