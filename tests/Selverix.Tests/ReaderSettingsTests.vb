@@ -98,9 +98,11 @@ Public Class ReaderSettingsTests
         Assert.Equal(44, page.UcComboText5.itemData)
         n = Par(Of CParNum)(Function(p) p.Key = n.Key)
         n.Value = ""
+        Dim dialogPath = myPath.Path_configuration ' the load keeps the file's name there for the next dialog
         Using t = AnswerFileDialog(file)
             page.MenuItemLoad.PerformClick()
         End Using
+        myPath.Path_configuration = dialogPath
         Assert.Equal(saved, Par(Of CParNum)(Function(p) p.Key = n.Key).Value)
         Assert.Equal(43, page.UcComboText5.itemData)
         page.updateGUI()
