@@ -280,8 +280,8 @@ Public Class CAutoUpdate
     End Function
 
     Public Function DownloadSetupZipAsync() As Exception
-        initLocalSetupPath()
         Try
+            initLocalSetupPath()
             Me.myWebClient.DownloadFileAsync(New Uri(Me.RemoteSetupZipFile()), _
                                             m_strLocalSetupZipFile, _
                                             downloadType.SETUPPACKAGE)
