@@ -333,9 +333,15 @@ Public Class CButtonMenu
 
   Private Sub DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
     ' Only the first dropped file is used. Image is set late-bound on whatever control raised the
-    ' event. An image loaded with FromFile keeps its file open while in use.
+    ' event. The loaded image is copied so that its file is not held open, and a file that is not
+    ' an image is ignored.
     Dim x() As String = CType(e.Data.GetData(DataFormats.FileDrop), String())
-    sender.Image = System.Drawing.Bitmap.FromFile(x(0))
+    Try
+      Using img As System.Drawing.Image = System.Drawing.Bitmap.FromFile(x(0))
+        sender.Image = New System.Drawing.Bitmap(img)
+      End Using
+    Catch ex As OutOfMemoryException
+    End Try
 
   End Sub
   '#######################################################################################
