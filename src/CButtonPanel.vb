@@ -51,8 +51,8 @@ Public Class CButtonPanel
 
 	Sub New(ByVal p As Panel)
 		myPanel = p
-		' This runs while the width and height are still 0, so the sizes passed to the other
-		' constructors only take effect on the next BackColor or HoverColor set.
+		' This runs while the width and height are still 0; the other constructors restyle the
+		' buttons once they have set the sizes.
 		updateButtons(True)
 		With shadowLabel
 			.BackColor = SystemColors.ButtonShadow
@@ -65,10 +65,12 @@ Public Class CButtonPanel
 	Sub New(ByVal p As Panel, ByVal buttonWidth As Integer)
 		Me.New(p)
 		m_buttonWidth = buttonWidth
+		updateButtons(False)
 	End Sub
 	Sub New(ByVal p As Panel, ByVal buttonWidth As Integer, ByVal buttonHeight As Integer)
 		Me.New(p, buttonWidth)
 		m_buttonHeight = buttonHeight
+		updateButtons(False)
 	End Sub
 	Private Sub setImagelist()
 		For Each ctlThis As Control In myPanel.Controls
@@ -126,7 +128,19 @@ Public Class CButtonPanel
 	Private Sub DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
 
 		Dim x() As String = CType(e.Data.GetData(DataFormats.FileDrop), String())
-		sender.Image = System.Drawing.Bitmap.FromFile(x(0))
+		Try
+			Dim newImage As Image
+			Using loaded As Image = System.Drawing.Image.FromFile(x(0))
+				newImage = New System.Drawing.Bitmap(loaded)
+			End Using
+			Dim oldImage As Image = DirectCast(sender, Button).Image
+			DirectCast(sender, Button).Image = newImage
+			If oldImage IsNot Nothing Then oldImage.Dispose()
+		Catch ex As OutOfMemoryException
+		Catch ex As System.IO.IOException
+		Catch ex As ArgumentException
+		Catch ex As UnauthorizedAccessException
+		End Try
 
 	End Sub
 	'#######################################################################################
