@@ -315,8 +315,8 @@ Public Class CDleMachine
 
             ' Polls with DoEvents so queued events, such as received data, are handled during the
             ' wait and can set bFrameReceived.
-            Dim timeout_ms As Integer = Environment.TickCount + Me.m_answerTimeout_ms
-            While Environment.TickCount < timeout_ms
+            Dim waitTimer As System.Diagnostics.Stopwatch = System.Diagnostics.Stopwatch.StartNew()
+            While waitTimer.ElapsedMilliseconds < Me.m_answerTimeout_ms
                 My.Application.DoEvents()
                 If bFrameReceived Then
                     ' Only a complete frame with a valid checksum restarts the connection request
