@@ -197,8 +197,9 @@ Public Class CGuiHelper
         ' Drawn at Height - 2 so the line sits just above the strip's bottom edge.
         Dim iy As Single = ts.Height - 2
         Dim iright As Single = ts.Width - 1
-        Dim p As Pen = New Pen(Color.Black)
-        e.Graphics.DrawLine(p, 0, iy, iright, iy)
+        Using p As Pen = New Pen(Color.Black)
+            e.Graphics.DrawLine(p, 0, iy, iright, iy)
+        End Using
     End Sub
 
     Public Shared Sub Draw3DseparatorH(ByVal g As Graphics, ByVal y As Integer)
