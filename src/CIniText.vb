@@ -36,7 +36,7 @@ Public Class CIniText
         strKey &= strKeySeparator
         For Each row In m_textLines
             If row.Trim Like strKey & "*" Then
-                Return row.Substring(strKey.Length)
+                Return row.TrimStart.Substring(strKey.Length)
             End If
         Next
         Return String.Empty
