@@ -254,7 +254,7 @@ Public Class CItemSequence
                 With ssb
                     If index > 0 Then .Append(Separator)
                     Dim newText As String = currentItems(key)
-                    If newText.Contains(Separator) Then newText = String.Format("""{0}""", newText)
+                    If newText.Contains(Separator) Then newText = String.Format("""{0}""", newText.Replace("""", """"""))
                     .Append(newText)
 
                 End With
