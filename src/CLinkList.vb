@@ -84,7 +84,7 @@ Public Class CLinkList
         Dim tag As CTag
 
         For Each tag In m_tagList
-            If tag.Tagnumber.CountryCode = countryCode AndAlso tag.Tagnumber.Nic = nic Then Return tag
+            If tag.Tagnumber IsNot Nothing Then If tag.Tagnumber.CountryCode = countryCode AndAlso tag.Tagnumber.Nic = nic Then Return tag
         Next
 
         Return Nothing
@@ -500,7 +500,7 @@ Public Class CLinkList
     End Function
 
     Public Function FindTag(ByVal searchTag As CTag) As CTag
-        Return FindTag(myLinkList, searchTag)
+        Return FindTag(Me, searchTag)
     End Function
 
     Public Function findTagExact(ByVal searchTag As CTag) As CTag
