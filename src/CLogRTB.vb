@@ -116,15 +116,18 @@ Public Class CLogRTB
     Public Sub LogLB(ByVal text As String)
         ' Holds back repainting until EndUpdate, which must always follow.
         m_listBox.BeginUpdate()
-        Select Case Me.m_appendMode
-            Case AppendModeConstants.Append
-                lb_appendText(text)
-            Case AppendModeConstants.AppendLine
-                lb_append(text)
-            Case AppendModeConstants.ReplaceLastLine
-                lb_replaceLastLine(text)
-        End Select
-        m_listBox.EndUpdate()
+        Try
+            Select Case Me.m_appendMode
+                Case AppendModeConstants.Append
+                    lb_appendText(text)
+                Case AppendModeConstants.AppendLine
+                    lb_append(text)
+                Case AppendModeConstants.ReplaceLastLine
+                    lb_replaceLastLine(text)
+            End Select
+        Finally
+            m_listBox.EndUpdate()
+        End Try
     End Sub
 
     Public Sub Log(ByVal text As String)
@@ -159,7 +162,7 @@ Public Class CLogRTB
             ' feed; with no line feed it is 0.
             Dim i As Integer = InStrRev(.Text, vbLf)
             .SelectionStart = i
-            .SelectionLength = .TextLength - i - 1
+            .SelectionLength = .TextLength - i
             ' ReadOnly is cleared for the replacement and then set back to its previous value.
             Dim always As Boolean = .ReadOnly
             .ReadOnly = False
