@@ -112,10 +112,12 @@ Public Class CMemoryGroupsList
 
         saveText.AppendLine(modUtl.inSquareBrackets(INISECTIONNAME_GROUPSLIST))
 
+        Dim iGroupCounterReal As Integer = 0
         For ikey = 0 To mgl.MemoryGroups().Count - 1 Step 1
             With mgl.MemoryGroups(ikey)
                 If .Selected Then
-                    saveText.AppendLine(CStr(ikey + 1) + "=" + .group_info_to_save_string())
+                    iGroupCounterReal = iGroupCounterReal + 1
+                    saveText.AppendLine(CStr(iGroupCounterReal) + "=" + .group_info_to_save_string())
                 End If
             End With
         Next
