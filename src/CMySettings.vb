@@ -898,6 +898,10 @@ Public Class CMySettings
         write_str("Export", INIKEY_EXPORT_LAST_FILE_LINKLIST, m_exportLastFileLinkList)
         write_str("Export", INIKEY_EXPORT_LAST_FILE_MEMORY, m_exportLastFileMemory)
 
+        write_str("Export", INIKEY_EXPORT_FILENAME_ALERTLIST, m_exportFileNameAlertList)
+        write_str("Export", INIKEY_EXPORT_FILENAME_LINKLIST, m_exportFileNameLinkList)
+        write_str("Export", INIKEY_EXPORT_FILENAME_MEMORY, m_exportFileNameMemory)
+
         write_int("Options", INIKEY_OPTIONS_AUTOSIZE_LISTVIEWCOLUMNS, m_autoSizeListViewColumns)
         write_int("Options", INIKEY_OPTIONS_EID_DISPLAY_FORMAT, m_eidDisplayFormat)
         write_int("Options", INIKEY_OPTIONS_EID_EXPORT_FORMAT, m_eidExportFormat)
@@ -935,7 +939,7 @@ Public Class CMySettings
 
         write_int("Import", INIKEY_IMPORT_LINKLIST_COLUMN_NO_EID, m_importLinkListColumnNoEID)
         write_int("Import", INIKEY_IMPORT_LINKLIST_COLUMN_NO_VID, m_importLinkListColumnNoVID)
-        write("Import", INIKEY_IMPORT_LINKLIST_FIELD_SEPARATOR, m_importLinkListFieldSeparator)
+        write_str("Import", INIKEY_IMPORT_LINKLIST_FIELD_SEPARATOR, m_importLinkListFieldSeparator)
         write_int("Import", INIKEY_IMPORT_LINKLIST_COLUMN_NO_AN, m_importLinkListColumnNoAN)
         write_int("Import", INIKEY_IMPORT_LINKLIST_COLUMN_NO_CC, m_importLinkListColumnNoCC)
         write_int("Import", INIKEY_IMPORT_LINKLIST_COLUMN_NO_NID, m_importLinkListColumnNoNID)
