@@ -34,9 +34,9 @@ Public Class CParQMenu
 
     Public Overrides Sub setValueFromFileString(stringFromFile As String)
         MyBase.setValueFromFileString(stringFromFile)
-        ' The file form is "id,caption". Only the text up to any further comma becomes the
+        ' The file form is "id,caption". Everything after the first comma becomes the
         ' caption.
-        Dim data As String() = Split(stringFromFile.Trim(New Char() {"["c, "]"c}), ",")
+        Dim data As String() = Split(stringFromFile.Trim(New Char() {"["c, "]"c}), ",", 2)
         Me.MenuId = 0
         Me.MenuCaption = ""
         If (data.Length > 0) AndAlso (Not String.IsNullOrEmpty(data(0))) AndAlso IsNumeric(data(0)) Then
