@@ -253,8 +253,7 @@ Public Class CPath
         ''' </summary>
         Get
             Dim activePath As String
-            ' Checks the parent of the stored path, not the folder itself, before using it.
-            If System.IO.Directory.Exists(System.IO.Path.GetDirectoryName(Me.m_filePathes.path_configuration)) = True Then
+            If System.IO.Directory.Exists(Me.m_filePathes.path_configuration) = True Then
                 activePath = Me.m_filePathes.path_configuration
             Else
                 activePath = CPath.buildDefaultPath_configuration()
