@@ -914,7 +914,7 @@ Public Class CReaderSettings
 
         End If
         '**************************************************
-        Dim p36 As CParameter = New CParNum(50, 132, PKEY_PRINTERFORMATFLAGS, 0, 9, 0)
+        Dim p36 As CParameter = New CParNum(50, 132, PKEY_PRINTERFORMATFLAGS, 0, &H1FFFF, 0)
         p36.Category = CCategory.RCAT.PrinterFormat
         m_items.Add(p36)
 
@@ -1408,8 +1408,8 @@ Public Class CReaderSettings
     End Sub
 
     Private Shared Function getValueStringForListParameter(ByVal p As CParList) As String
-        ' Lists without StringIds return the stored value as it is.
-        If p.StringIds Is Nothing Then
+        ' Lists without ListItems return the stored value as it is.
+        If p.ListItems Is Nothing Then
             Return p.Value
         End If
         Dim str As String = p.Value
