@@ -45,7 +45,7 @@ Public Class CSoftwareUpdate
         parentForm.BringToFront()
         ' This runs whenever remote version info was found, whatever button closed the dialog.
         If frmSoftwareUpdate.isRemoteVersionInfoAvailable Then
-            mySettings.SetProgramUpdateLastCheck(DateTime.MinValue)
+            mySettings.SetProgramUpdateLastCheck(DateTime.Now)
         End If
 
         If dlgResult = Windows.Forms.DialogResult.OK Then
