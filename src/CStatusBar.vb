@@ -116,7 +116,7 @@ Public Class CStatusBar
     ' Progressbar
     Public Sub show_Progressbar(ByVal marquee As Boolean)
         With m_progressbar
-            .Style = ProgressBarStyle.Marquee
+            .Style = If(marquee, ProgressBarStyle.Marquee, ProgressBarStyle.Blocks)
             .MarqueeAnimationSpeed = 50
             .Visible = True
         End With
