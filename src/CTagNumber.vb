@@ -164,7 +164,7 @@ Public Function strIsoLong() As String
     If True = AnimalFlag Then
         strTagNumberIsoLong = String.Format("A{0}{1:D2}{2:D2}{3}{4:D4}{5:D12}", RetaggingCounter, SpeciesCode, ReservedZone, strDataBlockPresentIsoLong(), CountryCode, Nic)
     Else
-        Dim ma As Integer = CInt((Me.Nic >> 52) And &HFFF)
+        Dim ma As Integer = CInt((m_tagNumber64 >> 52) And &HFFF)
         ' The low 52 bits are at most 2^52-1 = 4503599627370495, which is 16 digits, so D16 always
         ' fits.
         Dim au As Long = (CLng(m_tagNumber64) And &HFFFFFFFFFFFFF)
@@ -250,7 +250,7 @@ Private Sub strIso24631ToTagNumber(ByVal strIso24631 As String)
         uval = _max(strIso24631.Substring(7, 3), 999)
         m_countryCode = CInt(uval)
         m_tagNumber64 = (m_tagNumber64 Or (uval << 38))
-        uval = _max(strIso24631.Substring(10, 12), 999999999999)
+        uval = _max(strIso24631.Substring(10, 12), &H3FFFFFFFFF)
         m_nationalIdentificationCode = uval
         m_tagNumber64 = (m_tagNumber64 Or (uval))
     End If
