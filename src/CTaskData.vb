@@ -219,7 +219,7 @@ Public Class CTaskDescription
             Return Nothing
         End If
         Try
-            cnt = CInt(Val(fields(4)))
+            cnt = CInt(CDbl(fields(4)))
             If cnt < 0 Then
                 Return Nothing
             End If
