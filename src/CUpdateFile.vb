@@ -117,9 +117,9 @@ Public Class CUpdateFile
         Implements IComparer(Of CUpdateFile)
 
         Public Function Compare(ByVal uf1 As CUpdateFile, ByVal uf2 As CUpdateFile) As Integer Implements IComparer(Of CUpdateFile).Compare
-            ' The arguments are swapped to give a descending order. Versions compare as text
-            ' without case, not as numbers, so "1.9" sorts ahead of "1.10".
-            Dim result As Integer = StrComp(uf2.VersionString, uf1.VersionString, CompareMethod.Text)
+            ' The arguments are swapped to give a descending order. Versions compare part by
+            ' part, numeric parts as numbers, so "1.10" sorts ahead of "1.9".
+            Dim result As Integer = CUpdateFile.compareVersionStrings(uf2.VersionString, uf1.VersionString)
             If result = 0 Then
                 ' For the same version, extensions compare ascending and case-sensitive, so ".bl"
                 ' comes before ".exe".
@@ -461,13 +461,32 @@ Public Class CUpdateFile
 		Else
 			updateVersion = remove_leading_v_from_string(updateVersion)
 			readerVersionString = remove_leading_v_from_string(readerVersionString)
-			' This is an ordinal, case-sensitive text compare, unlike the sort. "1.3" beats "1.2",
-			' equal versions are not newer, and "2.10" is not newer than "2.9".
-			result = StrComp(updateVersion, readerVersionString, CompareMethod.Binary) > 0
+			' Versions compare part by part like the sort. "1.3" beats "1.2",
+			' equal versions are not newer, and "2.10" is newer than "2.9".
+			result = compareVersionStrings(updateVersion, readerVersionString) > 0
 		End If
 
 		Return result
 
+	End Function
+
+	Friend Shared Function compareVersionStrings(ByVal v1 As String, ByVal v2 As String) As Integer
+		Dim parts1() As String = If(v1, "").Split("."c)
+		Dim parts2() As String = If(v2, "").Split("."c)
+		For i As Integer = 0 To Math.Max(parts1.Length, parts2.Length) - 1
+			Dim p1 As String = If(i < parts1.Length, parts1(i), "")
+			Dim p2 As String = If(i < parts2.Length, parts2(i), "")
+			Dim n1 As Integer
+			Dim n2 As Integer
+			Dim r As Integer
+			If Integer.TryParse(p1, n1) AndAlso Integer.TryParse(p2, n2) Then
+				r = n1.CompareTo(n2)
+			Else
+				r = StrComp(p1, p2, CompareMethod.Text)
+			End If
+			If r <> 0 Then Return r
+		Next
+		Return 0
 	End Function
 
 	Public Sub New()
