@@ -188,7 +188,7 @@ Public Class Form1
             Try
                 Diagnostics.Process.Start(CSoftwareUpdate.programUpdater)
             Catch ex As Exception
-                ' nothing?
+                CGuiHelper.MsgBoxError(ex.Message, 0)
             End Try
         End If
 
@@ -717,9 +717,13 @@ Public Class Form1
                 End If
 
             Case Keys.F9
-                saveImageList(myImageList16, "image16-")
-
                 If myAppSettings.myTestFunctionsEnabled Then
+                    Try
+                        saveImageList(myImageList16, "image16-")
+                    Catch ex As Exception
+                        CGuiHelper.MsgBoxError(ex.Message, 0)
+                    End Try
+
                     goto_page(MenuID.MID_GOTO_TASKS)
                 End If
 
