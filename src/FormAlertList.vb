@@ -701,10 +701,10 @@ Public Class FormAlertList
     End Function
 
     ''' <summary>
-    ''' Only the status bar follows the selection; the menu states are set in updateGUI.
+    ''' The status bar and the edit and delete menu states follow the selection.
     ''' </summary>
     Private Sub ListViewAlerts_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListViewAlerts.SelectedIndexChanged
-        updateStatusBar()
+        updateGUI()
     End Sub
 
     Private Sub MenuItemConfigureColumns_Click(sender As Object, e As EventArgs) Handles MenuItemConfigureColumns.Click
