@@ -148,6 +148,7 @@ Public Class FormAppSettings
             myReaderSettings.save_showInSettings()
             myBroadCaster.sendBroadCast(CBroadCaster.BroadcastMessageId.MSG_READERSETTINGS_CONFIG_CHANGED)
         End If
+        form.Dispose()
     End Sub
 
     Private Sub FormAppSettings_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
@@ -168,6 +169,7 @@ Public Class FormAppSettings
             myBroadCaster.sendBroadCast(CBroadCaster.BroadcastMessageId.MSG_CURRENT_LNGFILE_CHANGED)
         End If
         ' Captions are refreshed on cancel too, not only after a new language file was picked.
+        form.Dispose()
         form = Nothing
 
         ' populate all current captions
