@@ -149,7 +149,7 @@ Public Class FormConnection
     End Sub
     Public Sub updateComportsList()
         ' With no selection, the list is refilled only if ports exist. With a selection, it is
-        ' kept while some available port's friendly name still equals the selected value, and
+        ' kept while some available port's port name still equals the selected value, and
         ' refilled otherwise.
         If ComboBoxComports.SelectedValue Is Nothing Then
             If availableComports.Count > 0 Then
@@ -157,7 +157,7 @@ Public Class FormConnection
             End If
         Else
             For Each port As Comport In availableComports
-                If port.FriendlyName = ComboBoxComports.SelectedValue Then Exit Sub
+                If port.Portname = ComboBoxComports.SelectedValue Then Exit Sub
             Next
             fillComboBoxWithSerialPorts(Me.ComboBoxComports, "")
         End If
