@@ -15,9 +15,8 @@ Public Class FormDeviceUpdate
         logRTB = New CLogRTB(RichTextBox1)
 
         myDleMachine.UpdateTarget = CDleMachine.UpdateTargetConstants.BLUETOOTH
-        logRTB.Log("update target {0}", myDleMachine.UpdateTarget.ToString)
-
         logRTB.Clear()
+        logRTB.Log("update target {0}", myDleMachine.UpdateTarget.ToString)
         Me.Refresh()
         bCancel = False
 
@@ -83,6 +82,10 @@ Public Class FormDeviceUpdate
         Do
             Threading.Thread.Sleep(100)
             My.Application.DoEvents()
+            If (bCancel) Then
+                updateTest = ERRCODES.err_userAbort
+                Exit Function
+            End If
         Loop While checkUsbConnected() <> ERRCODES.OK
 
         logRTB.Log("start firmware update...")
@@ -225,7 +228,8 @@ Public Class FormDeviceUpdate
 
     Private Function copyUpdateFile()
         Try
-            copyUpdateFile(todo_m_strSourceFile, todo_m_destFile)
+            Dim dstFile As String = Path.Combine(driveReader.Name, todo_m_destFile.Substring(Path.GetPathRoot(todo_m_destFile).Length))
+            copyUpdateFile(todo_m_strSourceFile, dstFile)
         Catch ex As Exception
             MsgBox(ex.Message)
             Return ERRCODES.err_copyFile
@@ -237,7 +241,7 @@ Public Class FormDeviceUpdate
         If Not My.Computer.FileSystem.DirectoryExists(fi.DirectoryName) Then
             My.Computer.FileSystem.CreateDirectory(fi.DirectoryName)
         End If
-        My.Computer.FileSystem.CopyFile(todo_m_strSourceFile, todo_m_destFile, True)
+        My.Computer.FileSystem.CopyFile(srcFile, dstFile, True)
     End Sub
 
 
