@@ -179,8 +179,8 @@ Public Class FormFirmwareUpdate
     End Function
 
     ''' <summary>
-    ''' StrComp compares character by character, not numerically. "1.10" against "1.9" marks the
-    ''' reader as older. Equal versions, or an empty reader version, get no tag.
+    ''' Versions compare part by part, numeric parts as numbers, as CUpdateFile sorts them. Equal
+    ''' versions, or an empty reader version, get no tag.
     ''' </summary>
     Private Sub showVersions(readerVersion As String, updateVersion As String)
 
@@ -188,7 +188,7 @@ Public Class FormFirmwareUpdate
         updateVersion = remove_v_from_versionstring(updateVersion)
 
         If (Not String.IsNullOrEmpty(readerVersion)) Then
-            Select Case StrComp(readerVersion, updateVersion)
+            Select Case CUpdateFile.compareVersionStrings(readerVersion, updateVersion)
                 Case -1
                     readerVersion = readerVersion & " " & strInfoOlder
                     updateVersion = updateVersion & " " & strInfoNewer
@@ -430,7 +430,8 @@ Public Class FormFirmwareUpdate
 
 
         ' The reader is now a USB drive, so the serial connection is dropped and auto-connect is
-        ' suspended. Auto-connect is restored if the drive is not found, or after the eject.
+        ' suspended. Auto-connect is restored if the drive is not found, the copy or eject fails,
+        ' or after the eject.
         autoConnectSuspend(True)
         myConnection.Disconnect()
         iErr = step_waitForDrive()
@@ -457,6 +458,7 @@ Public Class FormFirmwareUpdate
             If (traceEnabled()) Then
                 traceX("step_copyFile()failed")
             End If
+            autoConnectRestore()
             executeUpdateWithMSD = iErr
             Exit Function
         End If
@@ -469,6 +471,7 @@ Public Class FormFirmwareUpdate
             If (traceEnabled()) Then
                 traceX("step_ejectDrive()failed")
             End If
+            autoConnectRestore()
             executeUpdateWithMSD = iErr
             Exit Function
         End If
@@ -491,6 +494,7 @@ Public Class FormFirmwareUpdate
             executeUpdateWithMSD = iErr
             Exit Function
         End If
+        checkUsbConnected()
         ' strPortname holds the port found before the reader was switched to drive mode. If it no
         ' longer matches strUsbPortName, the run ends with err_wrong_comport.
         If (strPortname = strUsbPortName) Then
@@ -614,7 +618,7 @@ success:
     Private Function waitForReconnect_onSelectedComPort() As Integer
 
         ' This loop has no timeout. It ends when the configured port is found and Reconnect
-        ' succeeds, or when bCancel is set while the port is absent.
+        ' succeeds, or when bCancel is set.
         While (True)
 
             myDoEvents()
@@ -625,8 +629,11 @@ success:
                     waitForReconnect_onSelectedComPort = ERRCODES.OK
                     Exit Function
                 End If
+                If (bCancel) Then
+                    Exit While
+                End If
             Else
-                ' bCancel is only checked while the port is missing. It is set by Escape through
+                ' bCancel is checked whether or not the port is found. It is set by Escape through
                 ' OnEscapePressed, which myDoEvents lets through.
                 If (bCancel) Then
                     Exit While
@@ -995,6 +1002,7 @@ success:
         form.Width = LabelVersionUpdate.ClientSize.Width
         form.ShowDialog()
         Dim updateFile As CUpdateFile = form.SelectedUpdate()
+        form.Dispose()
         If (Not updateFile Is Nothing) Then
             Me.updateFile = updateFile
             switchCaptions()
