@@ -292,10 +292,13 @@ Public Class FormImportCsvAssistant
             If m_strFieldSeparator Is Nothing Then
                 m_strFieldSeparator = ComboBoxFieldSeparator.Text
             End If
-            ' A new separator shifts field positions, so the EID and VID assignments no longer
+            ' A new separator shifts field positions, so the column role assignments no longer
             ' point at the same data.
             m_columnNoEID = 0
             m_columnNoVID = 0
+            m_columnNoAN = 0
+            m_columnNoCC = 0
+            m_columnNoNID = 0
             showImportData()
             showLinkListPreview()
         End If
