@@ -16,7 +16,7 @@ Public Class FormInfo
     Private Sub Form2_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles MyBase.Paint
         ' The form background is the transparency key, so only this ellipse stays visible and
         ' gives the balloon its shape.
-        CreateGraphics.FillEllipse(Brushes.Yellow, 0, 0, Me.ClientSize.Width - 5, Me.ClientSize.Height - 5)
+        e.Graphics.FillEllipse(Brushes.Yellow, 0, 0, Me.ClientSize.Width - 5, Me.ClientSize.Height - 5)
     End Sub
 
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As EventArgs)
