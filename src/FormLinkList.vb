@@ -875,7 +875,7 @@ Public Class FormLinkList
             ' rebuilt afterwards, by Linklist_update.
             myLinkList.Remove(lvi.Tag)
         Next
-        myAlertList.DeselectAll()
+        myLinkList.DeselectAll()
         Linklist_update(True)
     End Sub
 
