@@ -678,7 +678,7 @@ Public Class FormMemory
         If dialog.ShowDialog = Windows.Forms.DialogResult.OK Then
             ' A name that is not allowed is dropped without a message.
             If CPath.is_fileName_allowed(dialog.FileName) Then
-                myPath.Path_memory = dialog.FileName
+                myPath.Path_memory = Path.GetDirectoryName(dialog.FileName)
                 Try
                     myMemoryGroupsList.saveToFile(dialog.FileName)
                 Catch ex As Exception
@@ -875,6 +875,9 @@ Public Class FormMemory
         bUpdating = True
         lv_selectAll(Me.ListViewMemoryGroup)
         bUpdating = prevUpdating
+        If bUpdating = False Then
+            updateStatusBars()
+        End If
     End Sub
 
     Private Sub ListViewMemoryGroup_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ListViewMemoryGroup.KeyDown
