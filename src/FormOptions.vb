@@ -259,9 +259,10 @@ Public Class FormOptions
                 myBroadCaster.sendBroadCast(CBroadCaster.BroadcastMessageId.MSG_READERSETTINGS_CONFIG_CHANGED)
             End If
             ' The interval combo is filled only when the update feature is on. Otherwise
-            ' SelectedValue is Nothing and CInt(Nothing) gives 0, so the interval becomes the enum
-            ' member with value 0.
-            .ProgramUpdateInterval = CType(CInt(ComboBoxProgramUpdateInterval.SelectedValue), CConstants.ProgramUpdateInterval)
+            ' SelectedValue is Nothing and the interval keeps its loaded value.
+            If ComboBoxProgramUpdateInterval.SelectedValue IsNot Nothing Then
+                .ProgramUpdateInterval = CType(CInt(ComboBoxProgramUpdateInterval.SelectedValue), CConstants.ProgramUpdateInterval)
+            End If
         End With
     End Sub
 
@@ -926,7 +927,7 @@ Public Class FormOptions
                 sb.AppendLine(buildPreviewLine("2", dateTime2.ToShortDateString, dateTime2.ToLongTimeString, strEid2, getCaption("16.223.0"), getCaption("16.221.0"), getCaption("6.140.3")))
                 sb.AppendLine(buildPreviewLine("3", dateTime3.ToShortDateString, dateTime3.ToLongTimeString, strEid3, "", "", getCaption("6.140.3")))
             End If
-            TextBoxExamplePreviewExport.Text = sb.ToString
+            TextBoxExamplePreviewExport.Text = replaceSpaceAndTab(sb.ToString)
         End With
     End Sub
 
