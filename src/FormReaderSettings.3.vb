@@ -165,10 +165,21 @@ Partial Public Class FormReaderSettings
     ''' <summary>
     ''' Clearing the panel lets initControls run again without stacking duplicate controls.
     ''' </summary>
+    Private Sub clearPanel(ByVal p As Panel)
+        Dim oldControls As New List(Of Control)
+        For Each c As Control In p.Controls
+            If TypeOf c Is ucParComboBox2 Then oldControls.Add(c)
+        Next
+        p.Controls.Clear()
+        For Each c As Control In oldControls
+            c.Dispose()
+        Next
+    End Sub
+
     Private Sub initPanel(ByVal p As Panel)
         p.Dock = DockStyle.Fill
         With p
-            .Controls.Clear()
+            clearPanel(p)
             .Padding = New System.Windows.Forms.Padding(5, 10, 0, 0)
         End With
     End Sub
@@ -283,7 +294,7 @@ Partial Public Class FormReaderSettings
             ' This panel docks to the top rather than filling its page as initPanel would. Its
             ' padding and clearing otherwise match initPanel.
             .Dock = DockStyle.Top
-            .Controls.Clear()
+            clearPanel(FlowLayoutPanelOutputFormat)
             .Padding = New System.Windows.Forms.Padding(5, 10, 0, 0)
         End With
         controlOutputFormat = add_ucParComboBox2("OutputFormat", FlowLayoutPanelOutputFormat)
