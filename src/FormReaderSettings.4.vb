@@ -497,13 +497,14 @@ Partial Public Class FormReaderSettings
         myForm1.txRx_show_start(_SID(SID.STATUS_writing_configuration_to_device))
         ' The Boolean result is mapped to 1 for success and -1 for failure.
         Dim iResult As Integer = If(_quickMenu_upload(), 1, -1)
-        Dim eSid As SID = SID.INFO_device_configuration_read_successfully
+        Dim eSid As SID = SID.INFO_device_configuration_updated_successfully
 
         If iResult < 0 Then eSid = SID.ERROR_failed_to_set_device_configuration
         myStatusBar.setText_Status(eSid)
         set_control_enable(PanelGetSetQuickMenu, bControlEnable)
         myStatusBar.ProgressbarVisible = bProgressbarVisible
 
+        Return iResult
     End Function
     Private Sub LabelTitle_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles LabelTitle.Click
         CXMenu.ShowAtMousePos(m_id, Me)
@@ -570,8 +571,8 @@ Partial Public Class FormReaderSettings
         oFileDialog.InitialDirectory = myPath.Path_configuration
 
         If (oFileDialog.ShowDialog() = System.Windows.Forms.DialogResult.OK) Then
-            ' The file name chosen by the user becomes the new configuration path.
-            myPath.Path_configuration = oFileDialog.FileName
+            ' The folder of the file chosen by the user becomes the new configuration path.
+            myPath.Path_configuration = Path.GetDirectoryName(oFileDialog.FileName)
 
             myReaderSettings.loadFromFile(oFileDialog.FileName)
 
