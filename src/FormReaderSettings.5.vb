@@ -949,13 +949,15 @@ Partial Public Class FormReaderSettings
         If bUpdating Then Return
         Dim p As CParQMenu
         Dim strKey As String
+        Dim ucs() As ucComboText = {UcComboText1, UcComboText2, UcComboText3, UcComboText4, UcComboText5, UcComboText6, _
+                                    UcComboText7, UcComboText8, UcComboText9, UcComboText10, UcComboText11}
 
         For i As Integer = 0 To 10
             strKey = "QMenu" & i.ToString
             p = myReaderSettings.FindParameterFromKey(strKey)
             If p IsNot Nothing Then
-                p.MenuId = UcComboText1.itemData
-                p.MenuCaption = UcComboText1.itemText
+                p.MenuId = ucs(i).itemData
+                p.MenuCaption = ucs(i).itemText
             End If
         Next i
 
