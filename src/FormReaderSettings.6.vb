@@ -399,7 +399,7 @@ Partial Public Class FormReaderSettings
 
             If CheckBoxCustomFormatTime.Checked Then
                 sb.Append(getCustomFormatFieldDelimiter)
-                sb.Append(Now.ToString("hh:mm:ss"))
+                sb.Append(Now.ToString("HH:mm:ss"))
             End If
 
             result = sb.ToString
@@ -614,6 +614,7 @@ Partial Public Class FormReaderSettings
         Dim dlg As New FormBarcodeCustomConfig
 
         dlg.ShowDialog()
+        dlg.Dispose()
     End Sub
 
     Private Sub LabelBarcodeCustomConfig_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LabelBarcodeCustomConfig.Click
