@@ -15,7 +15,9 @@ Public Class FormReader_base
 
     Public Overridable Sub updateDisplay(ByVal newImage As Image)
         ' Each frame is scaled to the display box's current size.
+        Dim oldImage As Image = m_pictureBox_display.Image
         m_pictureBox_display.Image = New Bitmap(newImage, m_pictureBox_display.Size)
+        If oldImage IsNot Nothing Then oldImage.Dispose()
     End Sub
 
     Private Sub remoteControl_DisplayUpdated(ByVal newImage As Image) Handles remoteControl.DisplayUpdated
@@ -26,7 +28,7 @@ Public Class FormReader_base
         Dim myRatio As Double
 
         ' update form Size
-        myRatio = m_pictureBox_original.Height / m_pictureBox_original.Image.Width
+        myRatio = m_pictureBox_original.Image.Height / m_pictureBox_original.Image.Width
         Me.Width = Me.Height / myRatio
 
         'update background Panel:
