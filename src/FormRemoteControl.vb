@@ -52,6 +52,7 @@ Public Class FormRemoteControl
         intRow = Val(arPixels(0))
         intCol = 0
         For intLoop = 1 To UBound(arPixels)
+            If arPixels(intLoop).Length = 0 Then Continue For
             cTemp = arPixels(intLoop)(0)
             Select Case cTemp
                 Case "*"
