@@ -412,6 +412,7 @@ Public Class FormSoftwareUpdate
             ' LocalSetupExeFile is set only here, after the installer file exists. Callers should
             ' read it only when the dialog result is OK.
             m_strLocalSetupExeFile = myAutoUpdater.LocalSetupExeFile
+            m_strLocalSetupZipFile = myAutoUpdater.LocalSetupZipFile
         End If
         Return 0
     End Function
