@@ -61,5 +61,6 @@ Public Class FormTestOnly
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim fd As New FormBarcodeCustomConfig
         fd.ShowDialog()
+        fd.Dispose()
     End Sub
 End Class
