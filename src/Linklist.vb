@@ -50,7 +50,8 @@ Public Class Linklist
 
             ' Line-end characters are trimmed as well, so leftovers from splitting never reach the
             ' fields.
-            newline = newline.Trim(New Char() {"[", "E", "]", vbCr, vbLf})
+            newline = newline.TrimStart(New Char() {"[", "E", vbCr, vbLf})
+            newline = newline.TrimEnd(New Char() {"]", vbCr, vbLf})
             newline = newline.Trim
             If newline.Length < 1 Then Continue For
 
