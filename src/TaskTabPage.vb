@@ -175,7 +175,7 @@ Public Class TaskTabPage
             For Each s As String In m_taskData.ColumnHeaders
                 m_listView.Columns.Add(s)
             Next s
-        Else
+        ElseIf m_taskData.Records.Count > 0 Then
             ' Without headers, the column count comes from the first record, so every record is
             ' expected to have at least that many fields.
             For cc As Integer = 0 To m_taskData.Records(0).Length - 1 Step 1
@@ -223,10 +223,10 @@ Public Class TaskTabPage
     Private Function columnHeaderText(ByVal idxColumn As Integer) As String
         Dim sRes As String = ""
         Const FIRST_CHAR As Integer = Asc("A"c)
-        ' Index 0 gives "A" and 25 gives "Z". Indices above 25 get an "A" in front, so 26 gives
+        ' Index 0 gives "A" and 25 gives "Z". Indices above 25 get a leading label in front, so 26 gives
         ' "AA" and 27 gives "AB".
         If idxColumn > 25 Then
-            sRes = "A" & Chr(FIRST_CHAR + (idxColumn) Mod 26)
+            sRes = columnHeaderText(idxColumn \ 26 - 1) & Chr(FIRST_CHAR + (idxColumn) Mod 26)
         Else
             sRes = Chr(FIRST_CHAR + (idxColumn) Mod 26)
         End If
