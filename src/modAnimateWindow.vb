@@ -15,7 +15,7 @@ Module modAnimateWindow
 
     Sub window_fade_in(hWnd As Integer, Optional dwTime As Integer = 200)
         ' .. $hWnd is window Handle, This is expected to be the current forms handled 
-        AnimateWindow(hWnd, 100, AW_CENTER)
+        AnimateWindow(hWnd, dwTime, AW_BLEND)
     End Sub
 
     ''' <summary>
@@ -23,7 +23,7 @@ Module modAnimateWindow
     ''' </summary>
     Sub window_fade_out(hWnd As Integer, Optional dwTime As Integer = 200)
         ' .. $hWnd is window Handle, This is expected to be the current forms handled 
-        AnimateWindow(hWnd, 100, AW_BLEND Or AW_HIDE)
+        AnimateWindow(hWnd, dwTime, AW_BLEND Or AW_HIDE)
     End Sub
 
 End Module
