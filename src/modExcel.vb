@@ -147,6 +147,7 @@ Module modExcel
         ' g_xlSheet.
         g_xlSheet = xlApp.Worksheets(1)
         xlSheet = g_xlSheet
+        itemSequenceMemory = New CItemSequenceMemoryExport
         '
         'Ein paar Überschriften schreiben
         '
