@@ -158,6 +158,7 @@ Module modExport
             export.strJdWeight = myFormMemory.ColumnHeaderJdWeight.Text
             export.strJdBarcode = myFormMemory.ColumnHeaderJdBarcode.Text
             export.strJdBarcodeType = myFormMemory.ColumnHeaderJdBarcodeType.Text
+            export.strJdTemperature = myFormMemory.ColumnHeaderJdTemperature.Text
         End If
 
         strExport = export.makeCsvLine()
