@@ -87,6 +87,7 @@ Friend Module modImportLinkList
         countSkip = 0
         countConflict = 0
         count4002 = 0
+        countReplaced = 0
 
         ' Fresh lists, so conflicts from an earlier import are never offered again.
         linkList_newEntries = New CLinkList()
@@ -549,6 +550,7 @@ Friend Module modImportLinkList
         countSkip = 0
         countConflict = 0
         count4002 = 0
+        countReplaced = 0
 
         ' Linklist is now a list of newEntries (links). It contains tags that are connected T1->T2 to
         ' some existing tags in the actual linklist. Now we need an associated List of the old Links T1->T2.
@@ -584,6 +586,9 @@ Friend Module modImportLinkList
             ' parsed table.
             If errCode <> 0 OrElse tag Is Nothing Then
                 ' abort due to data error
+                If errCode = 0 Then
+                    errCode = -1
+                End If
                 makeImportErrorText(line + 1, importTag.ImportFields, strFieldSeparator)
                 Exit For ' leave For loop
             End If
@@ -603,7 +608,7 @@ Friend Module modImportLinkList
         Next
 
         ' 0 when every row imported or no row was processed. Otherwise it is the error of the
-        ' failing row.
+        ' failing row, or -1 when its EID text could not be parsed into a tag.
         Return errCode
     End Function
 
