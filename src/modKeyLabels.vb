@@ -30,16 +30,17 @@ Module modKeyLabels
             Dim l As Label = TryCast(sender, Label)
 
             If l IsNot Nothing Then
-                Dim penSunken As New Pen(Color.White, 2)
-                Dim rect As System.Drawing.Rectangle = l.ClientRectangle
-                ' Shrinking by 1 keeps the right and bottom edge of the 2-pixel pen inside the
-                ' client area.
-                rect.Width -= 1
-                rect.Height -= 1
-                'outer 
-                e.Graphics.DrawRectangle(penSunken, rect)
-                'inner
-                e.Graphics.DrawRectangle(penSunken, New Rectangle(rect.Left + 1, rect.Top + 1, rect.Width - 2, rect.Height - 2))
+                Using penSunken As New Pen(Color.White, 2)
+                    Dim rect As System.Drawing.Rectangle = l.ClientRectangle
+                    ' Shrinking by 1 keeps the right and bottom edge of the 2-pixel pen inside the
+                    ' client area.
+                    rect.Width -= 1
+                    rect.Height -= 1
+                    'outer 
+                    e.Graphics.DrawRectangle(penSunken, rect)
+                    'inner
+                    e.Graphics.DrawRectangle(penSunken, New Rectangle(rect.Left + 1, rect.Top + 1, rect.Width - 2, rect.Height - 2))
+                End Using
             End If
         End If
     End Sub
