@@ -36,6 +36,7 @@ Module modLvDragDrop
     ''' when no item is selected or the drop lands between items.
     ''' </summary>
     Public Sub LV_DragDrop(ByVal lv As ListView, ByVal e As DragEventArgs)
+        tmrLVScroll.Enabled = False
         If lv.SelectedItems.Count = 0 Then
             Exit Sub
         End If
@@ -158,8 +159,10 @@ Module modLvDragDrop
             tmrLVScroll.Enabled = False
         End If
 
-        ' Move is set on every DragOver, whatever the data format.
-        e.Effect = DragDropEffects.Move ' Change the DragDrop effects to move
+        ' Move is set only when the data is a ListView selected-items collection.
+        If e.Data.GetDataPresent("System.Windows.Forms.ListView+SelectedListViewItemCollection") Then
+            e.Effect = DragDropEffects.Move ' Change the DragDrop effects to move
+        End If
         point_LView.X = e.X
         point_LView.Y = e.Y
         point_LView = lv.PointToClient(point_LView)
@@ -278,6 +281,10 @@ Module modLvDragDrop
                 End With
         End Select
 
+        graphixLView.Dispose()
+        penLV.Dispose()
+        brushLV.Dispose()
+
         ' The reason to put this in a condition where the hoverItem must be
         ' different than the saved Item is because otherwise the ListView is
         ' being redrawn all the time when the DragDrop event is called upon.
@@ -306,6 +313,7 @@ Module modLvDragDrop
     End Sub
     Public Sub LV_DragLeave(ByVal lv As ListView)
         ' The repaint removes the marker drawn during DragOver.
+        tmrLVScroll.Enabled = False
         lv.Invalidate() ' Repaint the listview
     End Sub
     Private Sub ScrollControl(ByRef ctrl As Control, ByRef Direction As Integer)
@@ -313,8 +321,8 @@ Module modLvDragDrop
         SendMessage(ctrl.Handle.ToInt32, WM_VSCROLL, Direction, vbNull)
     End Sub
     ''' <summary>
-    ''' Scrolls one line per timer interval, which DragOver sets to 100 ms, until DragOver disables
-    ''' the timer.
+    ''' Scrolls one line per timer interval, which DragOver sets to 100 ms, until DragOver, the drop
+    ''' or the leave handler disables the timer.
     ''' </summary>
     Private Sub tmrTick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrLVScroll.Tick
 
