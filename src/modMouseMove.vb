@@ -66,13 +66,15 @@ Module modMouseMove
     End Sub
     Public Sub addHandlersMenuStrip(ByVal ms As MenuStrip)
         Dim tsmi As ToolStripMenuItem
-        For Each tsmi In ms.Items
-            addToolStripItemHandler(tsmi)
+        For Each tsi As ToolStripItem In ms.Items
+            addToolStripItemHandler(tsi)
+            tsmi = TryCast(tsi, ToolStripMenuItem)
+            If tsmi Is Nothing Then Continue For
             Dim item As ToolStripItem
             For Each item In tsmi.DropDownItems
                 addToolStripItemHandler(item)
             Next item
-        Next tsmi
+        Next tsi
     End Sub
     Private Sub MouseMoved(ByVal sender As Object, ByVal e As MouseEventArgs)
         If translationToolActive Then
@@ -121,6 +123,7 @@ Module modMouseMove
     Private Function getCaptionKey(ByVal o As Object) As String
         Dim captionKey As String = ""
         Dim parentForm As Form = getParentForm(o)
+        If parentForm Is Nothing Then Return captionKey
 
         captionKey = _build_key_from_k(o, parentForm.Tag)
         If Not captionKey = "" Then    'id defined in tag
