@@ -70,9 +70,9 @@ Module modResources
         Return convBMPtoICO(theBMP, theBMP.Size)
     End Function
     Public Function convBMPtoICO(ByVal theBMP As Image, ByVal newSize As Size) As Icon
-        Dim myBitmap As New Bitmap(newSize.Width, newSize.Height)
-
-        Return System.Drawing.Icon.FromHandle(CType(theBMP, Bitmap).GetHicon)
+        Using myBitmap As New Bitmap(theBMP, newSize)
+            Return System.Drawing.Icon.FromHandle(myBitmap.GetHicon)
+        End Using
 
     End Function
 End Module
