@@ -400,6 +400,7 @@ Module modTaskCheck
                         CTask.FieldType.ft_conditionalCount, CTask.FieldType.ft_scaleWeight, CTask.FieldType.ft_conditionalWeight
                     'GS1
                     EICnum = task.Fields(counter).RecEIC
+                    wrong_fieldType = False
 
                     '------------------------------
                     Select Case EICnum
