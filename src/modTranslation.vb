@@ -487,9 +487,10 @@ Module modTranslation
         Dim key As String
         Dim caption As String
         For Each key In keys
-            ' Only keys already in captionTable are taken over from the file. Any file entry whose
-            ' key was never registered, or copied in by resetCaptionTable, is ignored.
-            If captionTable.ContainsKey(key) Then
+            ' Unless clearAll is set, only keys already in captionTable are taken over from the
+            ' file. Any file entry whose key was never registered, or copied in by
+            ' resetCaptionTable, is then ignored.
+            If clearAll OrElse captionTable.ContainsKey(key) Then
                 caption = INIAccess.INIRead(fullFileName, strStringsSection, key, "")
                 If codePage <> 0 Then
                     caption = convertToCodepage(caption, codePage)
