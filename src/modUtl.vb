@@ -54,7 +54,8 @@ Module modUtl
 
         ' With remove0, every zero byte is dropped wherever it sits, and scanning continues after
         ' it.
-        For Each b As Byte In byteArray
+        For i As Integer = startIndex To byteArray.Length - 1
+            Dim b As Byte = byteArray(i)
             If b = 0 Then
                 If Not remove0 Then
                     result.Append(Chr(b)) 'keep terminating 0 in output
@@ -725,12 +726,12 @@ Module modUtl
     Public Function getTemperatureFormDownloadString(ByVal strTemperature As String) As String
 
         ' Strings shorter than two characters are returned untouched. Otherwise one leading
-        ' non-digit is dropped, so "+21.5" becomes "21.5".
+        ' non-digit other than a minus sign is dropped, so "+21.5" becomes "21.5".
         If strTemperature.Length() < 2 Then
             Return strTemperature
         End If
 
-        If Not IsNumeric(strTemperature.Substring(0, 1)) Then
+        If Not IsNumeric(strTemperature.Substring(0, 1)) AndAlso strTemperature(0) <> "-"c Then
             Return strTemperature.Substring(1) ' remove first character
         End If
 
