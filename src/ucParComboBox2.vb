@@ -315,6 +315,7 @@ Public Class ucParComboBox2
     End Sub
 
     Private Sub ComboBoxValue_TextChanged(sender As Object, e As System.EventArgs) Handles ComboBoxValue.TextChanged
+        setEnableButtonSet()
         If Not bUpdating Then
             HighLight = Changed()
             RaiseEvent ValueChanged(Me)
@@ -422,7 +423,7 @@ Public Class ucParComboBox2
             If ComboBoxValue.DataSource Is Nothing Then
                 par.Value = DisplayValue
             Else
-                If Not String.IsNullOrEmpty(par.Value) AndAlso IsNumeric(par.Value) Then
+                If ComboBoxValue.SelectedItem IsNot Nothing Then
                     par.Value = ItemData
                 Else
                     par.Value = ""
