@@ -180,7 +180,7 @@ Public Class FormDeviceUpdate
 
         ' The drive gets about 15 seconds, polled every 100 ms, to appear after the mode switch.
         ' Escape or closing the form ends the wait early through bCancel.
-        Dim endTicks As Integer = Environment.TickCount + 15000
+        Dim waitTimer As System.Diagnostics.Stopwatch = System.Diagnostics.Stopwatch.StartNew()
         Do
             Threading.Thread.Sleep(100)
             myDoEvents()
@@ -202,7 +202,7 @@ Public Class FormDeviceUpdate
                 Return ERRCODES.err_SystemError
             End If
 
-        Loop While Environment.TickCount < endTicks
+        Loop While waitTimer.ElapsedMilliseconds < 15000
         logRTB.Log("timeout")
         Return ERRCODES.err_timeout
 

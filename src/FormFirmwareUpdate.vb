@@ -280,8 +280,8 @@ Public Class FormFirmwareUpdate
         bEscapeAllowed = False
         ' Waits 10 s before the OK button and the close box come back. myDoEvents keeps the form
         ' painting, and Escape only sets bCancel during this time.
-        Dim toTime As Integer = My.Computer.Clock.TickCount + 10000
-        Do While (My.Computer.Clock.TickCount < toTime)
+        Dim waitTimer As System.Diagnostics.Stopwatch = System.Diagnostics.Stopwatch.StartNew()
+        Do While (waitTimer.ElapsedMilliseconds < 10000)
             myDoEvents()
         Loop
         bEscapeAllowed = True
@@ -708,7 +708,7 @@ success:
         driveReader = Nothing
         ' Polls every 100 ms for up to 15 s. No matching drive keeps polling. More than one match
         ' fails at once, because the destination drive would be ambiguous.
-        Dim toTick As Integer = Environment.TickCount + 15000
+        Dim waitTimer As System.Diagnostics.Stopwatch = System.Diagnostics.Stopwatch.StartNew()
 
         Do
             Threading.Thread.Sleep(100)
@@ -726,7 +726,7 @@ success:
                     Exit Function
                 Case Else
             End Select
-        Loop While (Environment.TickCount < toTick)
+        Loop While (waitTimer.ElapsedMilliseconds < 15000)
         logRTB.Log("timeout")
         waitForDrive = ERRCODES.err_timeout
     End Function

@@ -544,7 +544,6 @@ abc:
     Public Function send_command2(ByVal strCommandLine As String, Optional ByVal strAnswerOK As String = "", Optional ByVal strAnswerError As String = "") As enumCommandResult
         Dim itRxCommandItem As String
         Dim numItems As Integer
-        Dim maxtime As Integer
 
         ' Re-disable DLE processing - it may have been turned off by a set of events being received, and we might get
         ' here again before it has chance to turn back on.
@@ -552,8 +551,8 @@ abc:
         numItems = Send(strCommandLine)
         If numItems <> enumCommandResult.result_OK Then Return numItems
         ' 2 seconds response time are plenty enough because the engenius radio takes an average of 500ms for invoking
-        maxtime = Environment.TickCount + 2000
-        Do While Environment.TickCount < maxtime
+        Dim waitTimer As System.Diagnostics.Stopwatch = System.Diagnostics.Stopwatch.StartNew()
+        Do While waitTimer.ElapsedMilliseconds < 2000
             ' protect from failure
             If bCancelRemoteControl = True Then
                 Return enumCommandResult.result_TIMEOUT
