@@ -91,7 +91,7 @@ Public Class FormBarcodeCustomConfig
         Dim openFileDialog1 As New OpenFileDialog()
         openFileDialog1.Filter = "Text (*.txt)|*.txt"
         openFileDialog1.Title = "Load Printer Barcode Config"
-        openFileDialog1.InitialDirectory = IO.Path.GetDirectoryName(myPath.Path_configuration)
+        openFileDialog1.InitialDirectory = myPath.Path_configuration
 
         If openFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             ' Repaints the form after the file dialog closes, before the file read runs.
@@ -111,7 +111,7 @@ Public Class FormBarcodeCustomConfig
         Dim saveFileDialog1 As New SaveFileDialog()
         saveFileDialog1.Filter = "Text (*.txt)|*.txt"
         saveFileDialog1.Title = "Save Printer Barcode Config"
-        saveFileDialog1.InitialDirectory = IO.Path.GetDirectoryName(myPath.Path_configuration)
+        saveFileDialog1.InitialDirectory = myPath.Path_configuration
         saveFileDialog1.DefaultExt = "txt"
 
         ' Returns Cancel both when the user cancels and when the file name is not allowed. A
