@@ -86,6 +86,17 @@ Public Class DataPagesTests
         Dim header As New CFile(IO.Path.Combine(dir, "a.alAlert"))
         header.ReadFileHeader()
         Assert.Equal(CAlertList.makeFileTypeString_alertList(), header.FileType)
+        ' Recorded data: only the selected groups are written, here the second one.
+        Dim kept = myMemoryGroupsList
+        myMemoryGroupsList = New CMemoryGroupsList
+        Dim evening As New CMemoryGroup(New String() {"1", "2", "Evening", "1"}) With {.Selected = True}
+        evening.addFields(New ArrayList From {New String() {"0", "14122026", "191512", "0", "0", "FDXB", "1000000982000123456701", "Cow1", ""}})
+        myMemoryGroupsList.Add(New CMemoryGroup(New String() {"0", "1", "Morning", "0"}))
+        myMemoryGroupsList.Add(evening)
+        myMemoryGroupsList.saveToFile(IO.Path.Combine(dir, "a.alRecords"))
+        myMemoryGroupsList.loadFromFile(IO.Path.Combine(dir, "a.alRecords"))
+        Assert.Equal("Cow1", myMemoryGroupsList.MemoryGroups.Single.GetRecord(0).Vid)
+        myMemoryGroupsList = kept
         IO.Directory.Delete(dir, True)
         End Sub)
     End Sub
