@@ -134,6 +134,9 @@ Public Class AppSettingsTests
             Assert.Equal(IO.File.ReadAllText(cfg), IO.File.ReadAllText(installedCfg))
             Assert.Single(shown) ' "Wrong file type!" for other.cfg, which is not copied
             Assert.False(IO.File.Exists(IO.Path.Combine(IO.Path.GetDirectoryName(installedCfg), "other.cfg")))
+            ' A side-menu item takes a dropped file as its image; a file that is no image is passed over.
+            GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(
+                MainWindow().CheckBoxLinklist, {New DragEventArgs(New DataObject(DataFormats.FileDrop, {apr}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)})
         Finally
             closer.Stop()
             IO.File.Delete(IO.Path.Combine(myPath.Path_taskDefinitions, "m4herd.apr"))
