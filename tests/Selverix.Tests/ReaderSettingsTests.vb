@@ -98,16 +98,25 @@ Public Class ReaderSettingsTests
         Assert.Equal(44, page.UcComboText5.itemData)
         n = Par(Of CParNum)(Function(p) p.Key = n.Key)
         n.Value = ""
-        Dim dialogPath = myPath.Path_configuration ' the load keeps the file's name there for the next dialog
+        Dim dialogPath = myPath.Path_configuration ' the load keeps the file's folder there for the next dialog
         Using t = AnswerFileDialog(file)
             page.MenuItemLoad.PerformClick()
         End Using
+        Assert.Equal(IO.Path.GetDirectoryName(file), myPath.Path_configuration)
         myPath.Path_configuration = dialogPath
         Assert.Equal(saved, Par(Of CParNum)(Function(p) p.Key = n.Key).Value)
         Assert.Equal(43, page.UcComboText5.itemData)
+        ' A list that the file leaves empty takes the item that the user picks.
+        Dim box = page.FlowLayoutPanelReaderSettings.Controls.OfType(Of ucParComboBox2).First(Function(c) c.ComboBoxValue.DataSource IsNot Nothing)
+        Dim listPar = myReaderSettings.FindParameterFromKey(box.Key)
+        Dim before = reader.State.Params(listPar.GN & "|" & listPar.PN)
+        listPar.Value = ""
+        box.updateControlValue()
+        box.ComboBoxValue.SelectedItem = box.ComboBoxValue.Items.Cast(Of ListItem).First(Function(i) CStr(i.ItemData) <> before)
         page.updateGUI()
         page.ButtonUpload.PerformClick()
         Assert.Equal({"43", "Memory Info"}, reader.State.QuickMenu(4))
+        Assert.Equal(CStr(box.ItemData), reader.State.Params(listPar.GN & "|" & listPar.PN))
         ' The same file made by another reader model is refused with the wrong-model message.
         IO.File.WriteAllText(file, IO.File.ReadAllText(file).Replace("AWR300", "APR600"))
         n = Par(Of CParNum)(Function(p) p.Key = n.Key)
