@@ -45,7 +45,7 @@ Public Class ProtocolRulesTests
 
     <Fact>
     Public Sub NumbersThatTheCodeWritesAsLiteralsMatchTheirNames()
-        ' FormReaderSettings.3 finds the WLAN category by the literal 9.
+        ' FormReaderSettings.Controls finds the WLAN category by the literal 9.
         Assert.Equal(9, CInt(CCategory.RCAT.Wlan))
         ' FormLinkList restores the tag format unless it was the literal 5.
         Assert.Equal(5, CInt(CConstants.TagDownloadFormat.LrTagLongAlert))
