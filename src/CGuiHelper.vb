@@ -128,7 +128,7 @@ Public Class CGuiHelper
 #Region "MsgBoxConfirm"
 
     ''' <summary>
-    ''' yes/no question
+    ''' yes/no/cancel question
     ''' </summary>
     Public Shared Function MsgBoxConfirm(ByVal prompt As String) As MsgBoxResult
         Dim strTitle As String = makeMsgBoxTitle(SID.MSGBOX_TITLE_please_confirm)
@@ -138,7 +138,7 @@ Public Class CGuiHelper
 
         ' DefaultButton2 makes the second button the default, so pressing Enter does not pick the
         ' first answer.
-        Dim nStyle As MsgBoxStyle = MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2
+        Dim nStyle As MsgBoxStyle = MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2
 
         MsgBoxConfirm = MsgBox(prompt, nStyle, strTitle)
 

@@ -72,7 +72,7 @@ Public Class FormEditListOption
     Protected Overrides ReadOnly Property CreateParams() As System.Windows.Forms.CreateParams
         Get
             Dim param As CreateParams = MyBase.CreateParams
-            param.ClassStyle = param.ClassStyle + 131072 'disable close button
+            param.ClassStyle = param.ClassStyle + 131072 'drop shadow
             Return param
         End Get
     End Property
