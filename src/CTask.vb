@@ -267,9 +267,9 @@ Public Class CTask
 
         pos = 6
 
-        ' &H33 is 51, the type getSelectionLists reads NumOptions from as a list number rather
-        ' than an option count, hence the wider range.
-        If field.Typ = &H33 Then
+        ' A selection list field is the type getSelectionLists reads NumOptions from as a list
+        ' number rather than an option count, hence the wider range.
+        If field.Typ = FieldType.ft_selectionList Then
             If UBound(us) >= pos Then field.NumOptions = CShort(valMinMax(us(pos), 0, 59, 0))
         Else
             If UBound(us) >= pos Then field.NumOptions = CShort(valMinMax(us(pos), 0, 16, 0))
@@ -552,7 +552,7 @@ Public Class CTask
 
         For idx As Integer = 0 To Me.m_num_Fields - 1
             With Me.m_fields(idx)
-                If .Typ = 51 Then
+                If .Typ = FieldType.ft_selectionList Then
                     Try
                         Dim slistNumber As Integer = .NumOptions
                         ' NumOptions holds the number of the selection list

@@ -814,7 +814,7 @@ success:
 
         Dim iErr As Integer = goto_page_update()
         Select Case iErr
-            Case 0
+            Case ERRCODES.OK
                 My.Computer.Audio.PlaySystemSound(System.Media.SystemSounds.Asterisk)
                 goto_page_finish()
                 Exit Sub

@@ -308,7 +308,7 @@ Public Class FormLinkList
             Me.Cursor = Cursors.Default
         End If
         'restore current value as specified in *.ini file
-        If eActiveTagDownloadFormat > -1 And eActiveTagDownloadFormat <> 5 Then CReaderCommands.set_download_format(eActiveTagDownloadFormat)
+        If eActiveTagDownloadFormat > -1 And eActiveTagDownloadFormat <> CConstants.TagDownloadFormat.LrTagLongAlert Then CReaderCommands.set_download_format(eActiveTagDownloadFormat)
         myForm1.RX_end(True)
         '
         'result values: see function sendGetLinklist of class clsLinkList 

@@ -359,11 +359,11 @@ Partial Public Class FormReaderSettings
         sb.AppendLine("WLANVersion: " & myReaderSettings.WlanVersion)
         sb.AppendLine("ShowAll: " & myReaderSettings.ShowAllParametersInSettings)
 
-        c = myReaderSettings.FindCategoryFromId(9)
+        c = myReaderSettings.FindCategoryFromId(CCategory.RCAT.Wlan)
         sb.AppendLine("WLAN category: " & c.ShowInSettings)
 
         For Each p As CParameter In myReaderSettings.Items
-            If p.Category = 9 Then
+            If p.Category = CCategory.RCAT.Wlan Then
                 sb.AppendLine(p.Caption & ": " & p.Available & ", " & p.ShowInSettings & ", " & p.Value)
             End If
         Next

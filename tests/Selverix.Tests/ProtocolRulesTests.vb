@@ -45,16 +45,10 @@ Public Class ProtocolRulesTests
 
     <Fact>
     Public Sub NumbersThatTheCodeWritesAsLiteralsMatchTheirNames()
-        ' FormReaderSettings.Controls finds the WLAN category by the literal 9.
-        Assert.Equal(9, CInt(CCategory.RCAT.Wlan))
-        ' FormLinkList restores the tag format unless it was the literal 5.
-        Assert.Equal(5, CInt(CConstants.TagDownloadFormat.LrTagLongAlert))
-        ' CTask sends option lines and reads list numbers by these literal types.
-        Assert.Equal(51, CInt(CTask.FieldType.ft_selectionList))
+        ' CTask sends option lines by these literal types.
         Assert.InRange(CInt(CTask.FieldType.ft_loop), 81, 84)
-        ' The firmware dialog goes to its finish page on 0 and its wait page on err_readerRestart.
-        Assert.Equal(0, CInt(ERRCODES.OK))
-        Assert.Equal(0, CInt(DEVICE_STATUS.DS_OK))
+        ' The firmware dialog goes to its finish page on ERRCODES.OK and its wait page on err_readerRestart.
+        Assert.Equal(CInt(ERRCODES.OK), CInt(DEVICE_STATUS.DS_OK))
         Assert.NotEqual(CInt(ERRCODES.err_readerRestart), CInt(DEVICE_STATUS.DS_NOT_A_SERIAL_PORT))
     End Sub
 End Class
