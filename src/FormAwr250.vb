@@ -6,7 +6,7 @@ Public Class FormAwr250
 
     End Sub
 
-    Private Sub FormApr600_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormAwr250_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Set the base-class display, original and background fields before calling initGUI.
         m_pictureBox_display = PictureBox_display
         m_pictureBox_original = PictureBox1

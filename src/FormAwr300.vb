@@ -1,5 +1,5 @@
 Public Class FormAwr300
-    Private Sub FormApr600_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FormAwr300_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         ' Init global variable
         m_pictureBox_display = PictureBox_display

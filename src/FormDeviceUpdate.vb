@@ -249,7 +249,7 @@ Public Class FormDeviceUpdate
     ''' updateTest runs synchronously on the UI thread from Shown, so the form is painted before
     ''' work starts. The log stays live only through the DoEvents calls inside the wait loops.
     ''' </summary>
-    Private Sub FormDriveTest_Shown(sender As Object, e As System.EventArgs) Handles MyBase.Shown
+    Private Sub FormDeviceUpdate_Shown(sender As Object, e As System.EventArgs) Handles MyBase.Shown
         Me.RichTextBox1.Cursor = Cursors.WaitCursor
         updateTest()
         Me.RichTextBox1.Cursor = Cursors.Default

@@ -127,7 +127,7 @@ Public Class FormEditTag
         ButtonCancel.Tag = 102
     End Sub
 
-    Private Sub FormEditAlert_Shown(sender As Object, e As System.EventArgs) Handles Me.Shown
+    Private Sub FormEditTag_Shown(sender As Object, e As System.EventArgs) Handles Me.Shown
         ' An existing tag with a null number opens with FREE VID ticked. Its CheckedChanged
         ' handler then moves focus to the VID box.
         If Not EditModeNew AndAlso m_tag.Tagnumber.isNumberNull Then

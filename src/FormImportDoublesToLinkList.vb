@@ -42,7 +42,7 @@ Public Class FormImportDoublesToLinkList
         myBroadCaster.sendBroadCast(CBroadCaster.BroadcastMessageId.MSG_MODAL_WINDOW_CLOSED)
     End Sub
 
-    Private Sub FormExportMemoryDoubleToLinkList_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FormImportDoublesToLinkList_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         setCaptions()
         Me.CenterToParent()
         ' With no tag set, the label keeps its designer sample text.

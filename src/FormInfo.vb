@@ -9,11 +9,11 @@ Public Class FormInfo
         End Set
     End Property
 
-    Private Sub Form2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Click
+    Private Sub FormInfo_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Click
         Close()
     End Sub
 
-    Private Sub Form2_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles MyBase.Paint
+    Private Sub FormInfo_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles MyBase.Paint
         ' The form background is the transparency key, so only this ellipse stays visible and
         ' gives the balloon its shape.
         e.Graphics.FillEllipse(Brushes.Yellow, 0, 0, Me.ClientSize.Width - 5, Me.ClientSize.Height - 5)
@@ -23,7 +23,7 @@ Public Class FormInfo
         Close()
     End Sub
 
-    Private Sub Form2_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub FormInfo_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         LabelInfo.BorderStyle = BorderStyle.None
         With LabelShadow
             ' The shadow sits 5 pixels right of and below the text label, 2 pixels smaller, behind
@@ -53,7 +53,7 @@ Public Class FormInfo
 
     End Sub
 
-    Private Sub Form2_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
+    Private Sub FormInfo_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
         Timer1.Enabled = True
     End Sub
 

@@ -270,7 +270,7 @@ Public Class FormOptions
     ''' Runs on every close path, including Cancel, the window close box and the update-search
     ''' close.
     ''' </summary>
-    Private Sub FormConfigExportLinkList_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FormOptions_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         myBroadCaster.sendBroadCast(CBroadCaster.BroadcastMessageId.MSG_MODAL_WINDOW_CLOSED)
     End Sub
 
@@ -391,7 +391,7 @@ Public Class FormOptions
     ''' match their items. setCaptions runs last because it re-binds the EID combos and restores
     ''' their indexes.
     ''' </summary>
-    Private Sub FormConfigExportLinkList_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub FormOptions_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' wegen Drawing-Bug MDI-Kind ohne Rahmen
         Width += 1
         CenterToParent()
@@ -688,7 +688,7 @@ Public Class FormOptions
     ''' 43 and panel height 529 give Top 38 and Height 491. The extra 2 pixels of width push its
     ''' right border out of view.
     ''' </summary>
-    Private Sub FormConfigExport_Resize(sender As Object, e As EventArgs) Handles Me.Resize
+    Private Sub FormOptions_Resize(sender As Object, e As EventArgs) Handles Me.Resize
         Dim p2 As Panel = Panel2
         p2.Top = Panel1.Top         ' links oben
         p2.Height = Panel1.Height
@@ -736,7 +736,7 @@ Public Class FormOptions
         End If
     End Sub
 
-    Private Sub FormConfigExport_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+    Private Sub FormOptions_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         If m_selectedOptionsKey <> "" Then
             selectNode(m_selectedOptionsKey)
         End If
