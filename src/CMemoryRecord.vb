@@ -307,7 +307,8 @@ Public Class CMemoryRecord
             rec.m_isGroupSeparator = True
         End If
 
-        rec.iActionCode = action
+        rec.ActionCode = CStr(action)
+        rec.m_actionCodePlus = CStr(actionPlus)
 
         ' Extra fields start at index 9, and their meaning depends on the action code. For
         ' example, code 133 reads barcode from 9, barcode type from 10 and temperature from 11.

@@ -113,16 +113,18 @@ Public Class CTaskDataRecord
     End Property
 
     ''' <summary>
-    ''' Fields are joined with commas without quoting. The separator test looks at the built length,
-    ''' so leading empty fields add no comma: {"", "a"} gives "a".
+    ''' Fields are joined with commas without quoting. Every field after the first is preceded by a
+    ''' comma, empty ones too: {"", "a"} gives ",a".
     ''' </summary>
     Public Function ToStringInExportFile(strSn As String) As String
         Dim strRecord As New StringBuilder()
+        Dim first As Boolean = True
 
         For Each str As String In Fields
-            If 0 < strRecord.Length Then
+            If Not first Then
                 strRecord.Append(",")
             End If
+            first = False
             strRecord.Append(str)
         Next
 

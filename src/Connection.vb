@@ -313,15 +313,22 @@ Public Class Connection
     Private Sub mySerialPort_DataReceived(sender As Object, e As SerialDataReceivedEventArgs) Handles mySerialPort.DataReceived
         ' SerialPort raises this on a secondary thread. DataReceived from a serial link therefore
         ' reaches subscribers off the UI thread, while TCP data arrives on the timer's thread.
-        Dim iBytesToRead As Integer = mySerialPort.BytesToRead
+        ' The port that raised the event is read, not the field, which Disconnect or Reconnect on
+        ' the UI thread may set to Nothing meanwhile.
+        Dim port As SerialPort = DirectCast(sender, SerialPort)
+        Try
+            Dim iBytesToRead As Integer = port.BytesToRead
 
-        If iBytesToRead < 1 Then Exit Sub
+            If iBytesToRead < 1 Then Exit Sub
 
-        ' Sized to what was buffered when the event fired; bytes arriving later come with the next
-        ' event.
-        Dim bytesIn(iBytesToRead - 1) As Byte
-        mySerialPort.Read(bytesIn, 0, iBytesToRead)
-        RaiseEvent DataReceived(bytesIn)
+            ' Sized to what was buffered when the event fired; bytes arriving later come with the next
+            ' event.
+            Dim bytesIn(iBytesToRead - 1) As Byte
+            port.Read(bytesIn, 0, iBytesToRead)
+            RaiseEvent DataReceived(bytesIn)
+        Catch ex As InvalidOperationException When Not port.IsOpen
+            ' The port was closed on the UI thread while this ran; its data goes with the link.
+        End Try
     End Sub
 
 #Region " network "

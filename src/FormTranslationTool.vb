@@ -15,6 +15,9 @@ Public Class FormTranslationTool
     Private myCaption_dirty As String = myCaption & "*"
     Private bitmapIcon As Bitmap = image_iconTranslationTool_32
     Private bitmapIconActive As Bitmap = image_iconTranslationToolActive_32
+    ' Made once, so switching focus does not create a new icon handle each time.
+    Private iconInactive As Icon = Icon.FromHandle(bitmapIcon.GetHicon())
+    Private iconActive As Icon = Icon.FromHandle(bitmapIconActive.GetHicon())
 
     Private bUntranslatedMarked As Boolean = False
 
@@ -33,12 +36,12 @@ Public Class FormTranslationTool
     End Sub
 
     Private Sub FormTranslationTool_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-        Me.Icon = Icon.FromHandle(bitmapIconActive.GetHicon())
+        Me.Icon = iconActive
         showHint(False)
     End Sub
 
     Private Sub FormTranslationTool_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
-        Me.Icon = Icon.FromHandle(bitmapIcon.GetHicon())
+        Me.Icon = iconInactive
     End Sub
 
     Private Sub handle_translation_table_changed()
@@ -265,7 +268,7 @@ Public Class FormTranslationTool
                         If ((englishText <> "") OrElse (Not IsDBNull(.Cells(1).Value))) Then
                             ' Writes only on a real difference, so the dirty flag is set only when
                             ' something changed.
-                            If Not (englishText = .Cells(1).Value) Then
+                            If Not (englishText = Convert.ToString(.Cells(1).Value)) Then
                                 captionTable(captionID) = englishText
                                 .Cells(1).Value = englishText
                                 m_dirtyFlag = True

@@ -102,7 +102,7 @@ Module modCommands
 
         version = ""
         numItems = sendCommand(CMD_GET_VERSION)
-        If numItems <> 0 Then
+        If numItems > 0 Then
             ' Item 1 must split into exactly one part; otherwise an empty string is returned.
             x = myRxMachine.SubItems(1)
             If x.Length = 1 Then version = x(0)

@@ -43,7 +43,7 @@ Module modOutputFormat
         intKeys.Add(New CIntKey(0, "6.949.2"))   'None
         intKeys.Add(New CIntKey(09, "6.949.3"))   'TAB
         intKeys.Add(New CIntKey(&H3B, "6.949.4"))   ';
-        intKeys.Add(New CIntKey(&H3B, "6.949.5"))   ';
+        intKeys.Add(New CIntKey(&H2C, "6.949.5"))   ',
         intKeys.Add(New CIntKey(Asc(" "), "6.949.6"))   'Blank
         Return listItemsFromIntKeyPairs(intKeys.ToArray)
     End Function

@@ -64,6 +64,24 @@ Public Class AppSettingsTests
     End Sub
 
     <Fact>
+    Public Sub P4_RestoreGivesBackTheEnglishTextOfAnEmptiedTranslation()
+        OnUi(Sub()
+        Dim shown As New List(Of String)
+        Using t = CloseNextMessage(shown), tool As New FormTranslationTool
+            tool.Show()
+            Dim row = tool.DataGridView1.Rows.Cast(Of DataGridViewRow).First(Function(r) readCaptionFromDictionary(CStr(r.Cells(0).Value), captionTable_english) <> "")
+            row.Cells(1).Value = DBNull.Value ' the user empties the cell
+            tool.DataGridView1.ClearSelection()
+            row.Cells(1).Selected = True
+            tool.ButtonRestore.PerformClick()
+            Assert.Equal(Of Object)(readCaptionFromDictionary(CStr(row.Cells(0).Value), captionTable_english), row.Cells(1).Value)
+            Assert.Empty(shown)
+            tool.Close() ' its unsaved-changes question is closed unanswered
+        End Using
+        End Sub)
+    End Sub
+
+    <Fact>
     Public Sub P2_ColumnOrderWrittenByOptionsReachesTheListKeys()
         OnUi(Sub()
         ' FormOptions stores the display order as a key string; the alert list reorders its columns by it.

@@ -82,9 +82,16 @@ Public Class ConnectionTests
     Public Sub C4_DisconnectEndsCommands()
         OnUi(Sub()
         Connect(reader)
+        Assert.Equal(3, CInt(sendCommand("CSV")))
         myConnection.Disconnect()
         Assert.False(myConnection.Connected)
         Assert.Equal(1, myConnection.SendData(1, 2))
+        ' The version query fails with "not connected" and gives no version, not the last reply's.
+        Dim shown As New List(Of String)
+        Using t = CloseNextMessage(shown)
+            Assert.Equal("", cmd_getVersion())
+        End Using
+        Assert.Single(shown)
         End Sub)
     End Sub
 

@@ -90,12 +90,15 @@ Public Class DataPagesTests
         Dim kept = myMemoryGroupsList
         myMemoryGroupsList = New CMemoryGroupsList
         Dim evening As New CMemoryGroup(New String() {"1", "2", "Evening", "1"}) With {.Selected = True}
-        evening.addFields(New ArrayList From {New String() {"0", "14122026", "191512", "0", "0", "FDXB", "1000000982000123456701", "Cow1", ""}})
+        evening.addFields(New ArrayList From {New String() {"0", "14122026", "191512", "130", "3", "FDXB", "1000000982000123456701", "Cow1", "", "512"}})
         myMemoryGroupsList.Add(New CMemoryGroup(New String() {"0", "1", "Morning", "0"}))
         myMemoryGroupsList.Add(evening)
         myMemoryGroupsList.saveToFile(IO.Path.Combine(dir, "a.alRecords"))
         myMemoryGroupsList.loadFromFile(IO.Path.Combine(dir, "a.alRecords"))
         Assert.Equal("Cow1", myMemoryGroupsList.MemoryGroups.Single.GetRecord(0).Vid)
+        ' The action codes are written back as they were read; the extra fields are not written.
+        Assert.Equal(130, myMemoryGroupsList.MemoryGroups.Single.GetRecord(0).iActionCode)
+        Assert.Contains(",130,3,FDXB,", myMemoryGroupsList.MemoryGroups.Single.GetRecord(0).ToStringInFile())
         myMemoryGroupsList = kept
         IO.Directory.Delete(dir, True)
         End Sub)

@@ -113,9 +113,11 @@ Public Class ReaderSettingsTests
         listPar.Value = ""
         box.updateControlValue()
         box.ComboBoxValue.SelectedItem = box.ComboBoxValue.Items.Cast(Of ListItem).First(Function(i) CStr(i.ItemData) <> before)
+        page.ComboBoxCustomFormatFieldDelimiter.SelectedIndex = 3 ' its fourth entry, the comma
         page.updateGUI()
         page.ButtonUpload.PerformClick()
         Assert.Equal({"43", "Memory Info"}, reader.State.QuickMenu(4))
+        Assert.Equal(24576, CInt(reader.State.Params("6|21")) And 57344) ' the custom format's comma code
         Assert.Equal(CStr(box.ItemData), reader.State.Params(listPar.GN & "|" & listPar.PN))
         ' The same file made by another reader model is refused with the wrong-model message.
         IO.File.WriteAllText(file, IO.File.ReadAllText(file).Replace("AWR300", "APR600"))
